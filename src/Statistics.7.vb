@@ -105,7 +105,7 @@ Partial Public Class Statistics
 
     End Sub
     'Firstボタン
-    Public Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         If FileName <> "" Then
             With LastSelection
@@ -128,7 +128,7 @@ Partial Public Class Statistics
         End If
     End Sub
     'Lastボタン
-    Public Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         If FileName <> "" Then
             With LastSelection
                 ' The selected chart moves forward by its own IntervalX, and with Connection on,
@@ -147,14 +147,14 @@ Partial Public Class Statistics
     End Sub
 
     'Previousボタン　前のデータにカーソルを移動
-    Public Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         With LastSelection
             .PreviousValue(.Standard, .Tolerance)
         End With
     End Sub
     'Nextボタン　次のデータにカーソルを移動
-    Public Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
         With LastSelection
             .NextValue(.Standard, .Tolerance)
         End With

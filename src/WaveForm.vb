@@ -66,8 +66,8 @@ Public Class WaveForm
         Me.Text = My.Resources.波形
         ' The statistics columns are hidden here and peak and integral columns are added. They are
         ' named from resources, so lookups must use the same resource strings.
-        StatisticsChartControl1.DataGridViewStatistics.Columns.Item("MIN").Visible = False
-        StatisticsChartControl1.DataGridViewStatistics.Columns.Item("MAX").Visible = False
+        StatisticsChartControl1.DataGridViewStatistics.Columns.Item("Min").Visible = False
+        StatisticsChartControl1.DataGridViewStatistics.Columns.Item("Max").Visible = False
         StatisticsChartControl1.DataGridViewStatistics.Columns.Item("Avg").Visible = False
         StatisticsChartControl1.DataGridViewStatistics.Columns.Item("Sigma").Visible = False
         StatisticsChartControl1.WaveButton.Visible = False
@@ -102,6 +102,9 @@ Public Class WaveForm
             .Chart1.Width = .Width - .DataGridViewStatistics.Width
         End With
 
+    End Sub
+    Private Sub 値表示ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 値表示ToolStripMenuItem.Click
+        ChartValueStatusUpdate(StatisticsChartControl1)
     End Sub
     Private Sub ChartValueStatusUpdate(ByRef sender As StatisticsChartControl)
         With sender

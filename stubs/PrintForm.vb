@@ -33,6 +33,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
             Dim area As Rectangle = If(printFormOption = PrintOption.ClientAreaOnly,
                                        printForm.RectangleToScreen(printForm.ClientRectangle), printForm.Bounds)
             Dim picture As New Bitmap(Math.Max(area.Width, 1), Math.Max(area.Height, 1))
+            Application.DoEvents()
             printForm.Refresh()
             Using g As Graphics = Graphics.FromImage(picture)
                 g.CopyFromScreen(area.Location, Point.Empty, area.Size)
