@@ -423,6 +423,20 @@ Public Class StatisticsChartControl
         MarkerUpdate()
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a check box click leaves the cell clean and a row header click raises no
+    ''' RowHeaderMouseClick, so the edit is ended and the row header hit is handed on here.
+    ''' </summary>
+    Private Sub DataGridViewStatistics_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewStatistics.CellContentClick
+        If e.ColumnIndex = 0 Then DataGridViewStatistics.EndEdit()
+    End Sub
+    Private Sub DataGridViewStatistics_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridViewStatistics.MouseClick
+        Dim hit As DataGridView.HitTestInfo = DataGridViewStatistics.HitTest(e.X, e.Y)
+        If hit.Type = DataGridViewHitTestType.RowHeader Then
+            DataGridViewStatistics_RowHeaderMouseClick(sender, New DataGridViewCellMouseEventArgs(-1, hit.RowIndex, e.X, e.Y, e))
+        End If
+    End Sub
+
     Public Sub NextValue(ByVal Value As Double, ByVal Value2 As Double)
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             Dim YValue As Double

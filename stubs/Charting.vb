@@ -683,6 +683,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     area.AxisX.ScaleView.Size = high - low
                     RaiseEvent AxisViewChanged(Me, New ViewEventArgs(area.AxisX, area))
                 End If
+                cursor.SelectionStart = Double.NaN
+                cursor.SelectionEnd = Double.NaN
                 Return
             End If
             Dim y As Double() = YRange(area, x)
