@@ -26,12 +26,13 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
         End Sub
 
         ''' <summary>
-        ''' Takes the client area (ClientAreaOnly) or the whole window (other options) from the
-        ''' screen and, with PrintToPreview, shows it in a preview window.
+        ''' Takes the client area (ClientAreaOnly) or the whole window (other options), as far as it
+        ''' is on the screen, from the screen and, with PrintToPreview, shows it in a preview window.
         ''' </summary>
         Public Sub Print(printForm As Form, printFormOption As PrintOption)
             Dim area As Rectangle = If(printFormOption = PrintOption.ClientAreaOnly,
                                        printForm.RectangleToScreen(printForm.ClientRectangle), printForm.Bounds)
+            area.Intersect(Screen.FromControl(printForm).Bounds)
             Dim picture As New Bitmap(Math.Max(area.Width, 1), Math.Max(area.Height, 1))
             Application.DoEvents()
             printForm.Refresh()

@@ -1,0 +1,44 @@
+Imports System.Threading
+Imports TrendViewer
+Imports R = TrendViewer.My.Resources.Resources
+
+''' <summary>T12 and P7: the Language menus write the ini file; the next start shows that language.</summary>
+Public Class LanguageTests
+
+    Private Shared ReadOnly Ini As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Sydazo", "TrendViewer", "TrendViewer.ini")
+
+    <Fact>
+    Public Sub LanguageChoiceAppliesAtTheNextStart()
+        Try
+            Dim shown As New List(Of String)
+            Ui.Run(Sub()
+                       Dim f As Statistics = TrendViewer.My.MyProject.Forms.Statistics
+                       f.Show()
+                       Ui.Answering(Sub() f.EnglishToolStripMenuItem.PerformClick(), Ui.Reply("OK", shown))
+                   End Sub)
+            Assert.Equal("en-US", IO.File.ReadAllLines(Ini).Last())
+            Ui.Run(Sub()
+                       Dim f As Statistics = TrendViewer.My.MyProject.Forms.Statistics
+                       Assert.Equal("File", f.ファイルToolStripMenuItem.Text)
+                       f.Show()
+                       Assert.Equal("MMS statistics data", f.Text)
+                       Assert.Equal("Integral", f.StatisticsChartControl1.Chart1.Titles(0).Text)
+                       Assert.Equal("Axis settings", f.StatisticsChartControl1.座標軸設定ToolStripMenuItem.Text)
+                       f.プロセスToolStripMenuItem.PerformClick()
+                       Dim p As ProcessForm = Application.OpenForms.OfType(Of ProcessForm)().Single()
+                       Assert.Equal("Load", p.読込ToolStripMenuItem.Text)
+                       Ui.Answering(Sub() p.中文ToolStripMenuItem.PerformClick(), Ui.Reply("OK", shown))
+                   End Sub)
+            Assert.Equal("The language applies at the next start.", shown(0))
+            Assert.Equal("zh-TW", IO.File.ReadAllLines(Ini).Last())
+            Ui.Run(Sub()
+                       Dim f As ProcessForm = New ProcessForm()
+                       Assert.Equal("讀取", f.読込ToolStripMenuItem.Text)
+                       Assert.Equal("預定生產數", f.Label3.Text)
+                   End Sub)
+        Finally
+            IO.File.Delete(Ini)
+        End Try
+    End Sub
+
+End Class
