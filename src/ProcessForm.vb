@@ -1241,6 +1241,7 @@ Public Class ProcessForm
         Dim culture As String = "zh-CN"
         ProcessWriteCulture(culture)
         ProcessFormWriteCulture(culture)
+        ProcessLanguageMsg()
     End Sub
 #End Region
     Public Sub Button1_Click(sender As Object, e As EventArgs)

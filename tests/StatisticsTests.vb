@@ -199,11 +199,20 @@ Public Class StatisticsTests
                    Assert.Equal(f.FlowLayoutPanel1.Height, f.StatisticsChartControl1.Height)
                    f.列表示ToolStripMenuItem1.PerformClick()
                    Assert.Equal(2, Settings.FormColumn)
+                   ' The panel fills the window between menu and status bar; the buttons follow the charts.
+                   Assert.InRange(f.FlowLayoutPanel1.Top, f.MenuStrip1.Bottom, f.MenuStrip1.Bottom + 4)
+                   Assert.InRange(f.FlowLayoutPanel1.Bottom, f.ClientSize.Height - 30, f.StatusStrip1.Top)
+                   Assert.True(f.Button1.Top >= f.StatisticsChartControl12.Bottom)
+                   Assert.Equal(f.Button1.Top, f.Button4.Top)
                    f.Size = New Size(1000, 700)
                    Ui.Pump(100)
                    Assert.Equal(f.StatisticsChartControl1.Top, f.StatisticsChartControl2.Top)
                    Assert.True(f.StatisticsChartControl3.Top > f.StatisticsChartControl2.Top)
                    Assert.Equal(1000 \ 2 - 20, f.StatisticsChartControl1.Width)
+                   With f.StatisticsChartControl1
+                       Assert.Equal(.Chart1.Right, .DataGridViewStatistics.Left)
+                       Assert.Equal(.Width, .DataGridViewStatistics.Right)
+                   End With
                    ' Six rows: each chart is a sixth of the panel, less 9.
                    Assert.Equal(CInt(f.FlowLayoutPanel1.Height / 6 - 9), f.StatisticsChartControl1.Height)
                End Sub)
