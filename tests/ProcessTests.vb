@@ -4,8 +4,14 @@ Imports R = TrendViewer.My.Resources.Resources
 ''' <summary>The jobs of the Process window, opened from the Statistics window as the program does.</summary>
 Public Class ProcessTests
 
-    ''' <summary>Opens ProcessForm with 画面切替 > プロセス and loads the log with 読込.</summary>
-    Private Shared Function Open(ByVal log As String) As ProcessForm
+    ''' <summary>
+    ''' Opens ProcessForm with 画面切替 > プロセス and loads with 読込 a log in MMS_DATA/Line1_abcdefgh,
+    ''' whose settings file is Settings/Line1.xml.
+    ''' </summary>
+    Private Shared Function Open(Optional ByRef log As String = Nothing) As ProcessForm
+        Dim root As String = Ui.Folder()
+        Ui.Put(root, "Settings/Line1.xml", "Line1.xml")
+        log = Ui.Put(root, "MMS_DATA/Line1_abcdefgh/Line1_A_240501.csv", "Line1_A_240501.csv")
         Dim statistics As Statistics = TrendViewer.My.MyProject.Forms.Statistics
         statistics.Show()
         statistics.プロセスToolStripMenuItem.PerformClick()
@@ -27,9 +33,7 @@ Public Class ProcessTests
     <Fact>
     Public Sub LoadShowsChartsAndProductionProgress()
         Ui.Run(Sub()
-                   Dim root As String = Ui.Folder()
-                   Ui.Put(root, "Settings/Line1.xml", "Line1.xml")
-                   Dim f As ProcessForm = Open(Ui.Put(root, "MMS_DATA/Line1_abcdefgh/Line1_A_240501.csv", "Line1_A_240501.csv"))
+                   Dim f As ProcessForm = Open()
                    With f.StatisticsChartControl2.Chart1.Series("Series2").Points
                        Assert.Equal(4, .Count)
                        Assert.Equal(12.4, .Item(3).YValues(0))
@@ -55,10 +59,8 @@ Public Class ProcessTests
     <Fact>
     Public Sub UpdateButtonRecomputesFromAChosenSettingsFile()
         Ui.Run(Sub()
-                   Dim root As String = Ui.Folder()
-                   Ui.Put(root, "Settings/Line1.xml", "Line1.xml")
-                   Dim f As ProcessForm = Open(Ui.Put(root, "MMS_DATA/Line1_abcdefgh/Line1_A_240501.csv", "Line1_A_240501.csv"))
-                   Dim other As String = IO.Path.Combine(root, "other.xml")
+                   Dim f As ProcessForm = Open()
+                   Dim other As String = IO.Path.Combine(Ui.Folder(), "other.xml")
                    IO.File.WriteAllText(other, "<s>" & vbCrLf & "<product_schedule_count>4</product_schedule_count>" & vbCrLf & "<measuringTime>5000</measuringTime>" & vbCrLf & "</s>")
                    Ui.Answering(Sub() f.UpdateButton.PerformClick(), Ui.OpenFile(other))
                    Assert.Equal("5", f.Cycletime.Text)
@@ -77,9 +79,7 @@ Public Class ProcessTests
     <Fact>
     Public Sub MeasurementFollowsTheLogAndColoursNgShots()
         Ui.Run(Sub()
-                   Dim root As String = Ui.Folder()
-                   Ui.Put(root, "Settings/Line1.xml", "Line1.xml")
-                   Dim log As String = Ui.Put(root, "MMS_DATA/Line1_abcdefgh/Line1_A_240501.csv", "Line1_A_240501.csv")
+                   Dim log As String = Nothing
                    Dim f As ProcessForm = Open(log)
                    Dim line As String = IO.File.ReadAllLines(log)(4)
                    f.計測ToolStripMenuItem.PerformClick()
@@ -101,9 +101,7 @@ Public Class ProcessTests
     <Fact>
     Public Sub CursorOnOneChartMovesTheOther()
         Ui.Run(Sub()
-                   Dim root As String = Ui.Folder()
-                   Ui.Put(root, "Settings/Line1.xml", "Line1.xml")
-                   Dim f As ProcessForm = Open(Ui.Put(root, "MMS_DATA/Line1_abcdefgh/Line1_A_240501.csv", "Line1_A_240501.csv"))
+                   Dim f As ProcessForm = Open()
                    Ui.Drag(f.StatisticsChartControl2.Chart1, 0.67, 0.67)
                    Assert.Equal(3.0, f.StatisticsChartControl1.Chart1.ChartAreas(0).CursorX.Position)
                    Assert.Equal("3", f.ToolStripStatusLabel4.Text)
