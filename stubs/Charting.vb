@@ -376,13 +376,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class CursorEventArgs
-        Inherits EventArgs
-        Public ReadOnly Property Axis As Axis
-        Public ReadOnly Property ChartArea As ChartArea
+        Inherits ViewEventArgs
 
         Public Sub New(axis As Axis, area As ChartArea)
-            Me.Axis = axis
-            ChartArea = area
+            MyBase.New(axis, area)
         End Sub
     End Class
 
