@@ -42,7 +42,7 @@ Public Class ProcessChartControl
     ''' Filled from index 1 by Value; index 0 is never set.
     ''' </summary>
     Dim ChartValue(34) As Double
-    Dim ChartCursorPositon As Integer
+    Dim ChartCursorPositon As Integer = 1
 
 
     Public Sub New()
@@ -326,6 +326,7 @@ Public Class ProcessChartControl
             ' Keeps the cursor inside shots 1 to LogShotNo.Count.
             If FCursor.Position <= 0 Then
                 FCursor.Position = 1
+                ChartCursorPositon = 1
             End If
 
             If FCursor.Position >= LogShotNo.Count Then

@@ -225,7 +225,7 @@ Public Class ProcessForm
         If FileName = "" Then
             ofd.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
         Else
-            ofd.InitialDirectory = Path.GetFullPath(FileName)
+            ofd.InitialDirectory = Path.GetDirectoryName(FileName)
         End If
         ofd.Filter = My.Resources.String5
         ofd.FilterIndex = 1
@@ -308,11 +308,13 @@ Public Class ProcessForm
         End If
     End Sub
     Private Sub UpdateButton_Click(sender As Object, e As EventArgs) Handles UpdateButton.Click
+        Dim UpdateTimerEnableOption As Boolean = Timer1.Enabled
         Timer1.Enabled = False
         ' If the dialog is cancelled, SettingFileVisible becomes False and the progress update
         ' below returns at once.
         SettingFileRead()
         ProcessSettingProgresbarUpdata()
+        Timer1.Enabled = UpdateTimerEnableOption
     End Sub
     ''' <summary>
     ''' Reopens the log on each call and skips the first ProcessLineCount lines, so repeated calls
@@ -325,6 +327,8 @@ Public Class ProcessForm
         Dim proLinerdCnt As Integer
         Dim ProTimerEnableOption As Boolean = Timer1.Enabled
         Timer1.Enabled = False
+        ' The stream that the load opened is closed before the log is opened again here.
+        If pfs IsNot Nothing Then pfs.Close()
         pfs = New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         psr = New StreamReader(pfs, System.Text.Encoding.GetEncoding("Shift_JIS"))
         proLinerdCnt = 0
@@ -360,7 +364,7 @@ Public Class ProcessForm
             .Filename = FileName
             .SetShotNo(ShotNo)
             .SetDateTime(ProcessDateTime)
-            .SetChartData(ProcessPkPrs)
+            .SetChartData(ProcessIntegDat)
         End With
         With StatisticsChartControl1
             .IntervalX = 1
@@ -542,14 +546,14 @@ Public Class ProcessForm
             .Filename = FileName
             .SetShotNo(ShotNo)
             .SetDateTime(ProcessDateTime)
-            .SetChartData(ProcessPkPrs)
+            .SetChartData(ProcessIntegDat)
         End With
         With StatisticsChartControl1
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
             .SetDateTime(ProcessDateTime)
-            .SetChartData(ProcessIntegDat)
+            .SetChartData(ProcessPkPrs)
         End With
         If ProcessLineCount > ProcessLineUpdateCount Then
             ' Series are cleared on the first draw and whenever statistics mode is active. In
@@ -739,7 +743,7 @@ Public Class ProcessForm
         If SettingFileName = "" Then
             ProcessOFD.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
         Else
-            ProcessOFD.InitialDirectory = Path.GetFullPath(FileName)
+            ProcessOFD.InitialDirectory = Path.GetDirectoryName(FileName)
         End If
         ProcessOFD.Filter = My.Resources.String100
         ProcessOFD.FilterIndex = 1
@@ -778,6 +782,8 @@ Public Class ProcessForm
                     End If
                 End If
             Loop
+            psr.Close()
+            pfs.Close()
             DoubleProductmeasuringtime = Double.Parse(productmeasuringtime)
             ' The file gives measuringTime in milliseconds, and the label shows seconds. Example:
             ' 2500 becomes 2.5.
@@ -790,12 +796,16 @@ Public Class ProcessForm
     End Sub
     ''' <summary>
     ''' Same parsing as SettingFileRead, but on the settings file derived from the log folder, and
-    ''' without a dialog. Keep the two in step.
+    ''' without a dialog. Keep the two in step. Without that file no progress is shown.
     ''' </summary>
     Public Sub ProcessSettingAnalysis()
         SettingFileName = SettingFileDirectry
         SettingFileLabelName = My.Resources.設定ファイル & ":" & Path.GetFileNameWithoutExtension(SettingFileDirectry)
         SettingFileNameLabel.Text = SettingFileLabelName
+        SettingFileVisible = File.Exists(SettingFileName)
+        If SettingFileVisible = False Then
+            Exit Sub
+        End If
         pfs = New FileStream(SettingFileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         psr = New StreamReader(pfs, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Dim line As String
@@ -820,6 +830,8 @@ Public Class ProcessForm
                 End If
             End If
         Loop
+        psr.Close()
+        pfs.Close()
         DoubleProductmeasuringtime = Double.Parse(productmeasuringtime)
         DoubleProductmeasuringtime /= 1000.0
         ProductshotCount.Text = productschedulecount
@@ -827,13 +839,16 @@ Public Class ProcessForm
     End Sub
     ''' <summary>
     ''' Fills the three doughnuts and the completion estimate. It does nothing until a settings file
-    ''' has been read and a log loaded.
+    ''' has been read and a log of at least two shots loaded.
     ''' </summary>
     Public Sub ProcessSettingProgresbarUpdata()
         If SettingFileVisible = False Then
             Exit Sub
         End If
         If TrendLord = False Then
+            Exit Sub
+        End If
+        If ChartCount <= 1 Then
             Exit Sub
         End If
         ProductionCountLabel.Text = My.Resources.String101 & ProductshotCount.Text
@@ -889,10 +904,9 @@ Public Class ProcessForm
         totalhour = hour - starthour
         totalminute = minute - startminute
         totalsecond = second - startsecond
-        ' Only the day, hour, minute and second differences between the first and last shot enter
-        ' the span. Example: 08:00:00 to 10:30:00 on the same day gives 9000 s, and 3000 s of that
+        ' The span runs from the first shot's date and time to the last one's. Example: 08:00:00 to 10:30:00 on the same day gives 9000 s, and 3000 s of that
         ' is a 33% operating rate.
-        TotalTime = totalday * 86400 + totalhour * 3600 + totalminute * 60 + totalsecond
+        TotalTime = DateDiff(DateInterval.Second, ProcessDateTime(0), ProcessDateTime(ProcessDateTime.Count - 1))
         Operatingrate = CInt(Math.Round(INTOperatingTime / TotalTime * 100, 1))
         If Operatingrate > 100 Then
             Operatingrate = 100
@@ -945,9 +959,9 @@ Public Class ProcessForm
     ''' ProgressBar2 but does not make Label8 visible. Change both together.
     ''' </summary>
     Private Sub ProcessProgressMeasurement()
-        ' It exits when either the scheduled count or the cycle time is 0, so the later divisions
-        ' never use those zeros.
-        If CDbl(ProductshotCount.Text) = 0 Or ProductshotCount.Text = "" Or CDbl(Cycletime.Text) = 0 Or Cycletime.Text = "" Then
+        ' It exits when either the scheduled count or the cycle time is 0, or fewer than two shots
+        ' are plotted, so the later divisions and indexes never use those zeros.
+        If CDbl(ProductshotCount.Text) = 0 Or ProductshotCount.Text = "" Or CDbl(Cycletime.Text) = 0 Or Cycletime.Text = "" Or ChartCount <= 1 Then
             Exit Sub
         Else
             ShotOKCount = 0
@@ -993,7 +1007,7 @@ Public Class ProcessForm
             totalhour = hour - starthour
             totalminute = minute - startminute
             totalsecond = second - startsecond
-            TotalTime = totalday * 86400 + totalhour * 3600 + totalminute * 60 + totalsecond
+            TotalTime = DateDiff(DateInterval.Second, ProcessDateTime(0), ProcessDateTime(ProcessDateTime.Count - 1))
 
             Operatingrate = CInt(Math.Round(INTOperatingTime / TotalTime * 100, 1))
             If Operatingrate > 100 Then

@@ -281,9 +281,9 @@ Partial Public Class Statistics
         ' least one row is assumed.
         If FlowHeight = 0 Then FlowHeight = 1
         ' Adds a row for an odd chart left over in two-column mode. Example: 5 visible charts give
-        ' 2 full rows, and 5 Mod 2 = 1 makes 3 rows. In one-column mode the count equals the row
-        ' count, so nothing is added.
-        If (visibleForms Mod FlowHeight) > 0 Then FlowHeight = FlowHeight + 1
+        ' 2 full rows, which hold 4, so a third row is added. In one-column mode the count equals
+        ' the row count, so nothing is added.
+        If FlowHeight * FormColumns < visibleForms Then FlowHeight = FlowHeight + 1
 
         Dim Formstern As Int32
         ' Drops rows until each row is at least MinimumHeight tall. The loop runs at most
@@ -336,7 +336,8 @@ Partial Public Class Statistics
         'ライブ中タイマーストップ
         Timer1.Enabled = False
         ' The file is opened read-only with FileShare.ReadWrite, so another process may keep
-        ' writing to the log while it is read here.
+        ' writing to the log while it is read here. The stream that the open opened is closed first.
+        If fs IsNot Nothing Then fs.Close()
         fs = New FileStream(FileName, FileMode.Open, _
           FileAccess.Read, FileShare.ReadWrite)
         ' The log is decoded as Shift_JIS, so the Japanese text in it reads correctly.

@@ -240,7 +240,7 @@ Partial Public Class Statistics
             ' The first open starts in MMS_DATA under the user profile.
             fbd.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
         Else
-            fbd.InitialDirectory = Path.GetFullPath(FileName)
+            fbd.InitialDirectory = Path.GetDirectoryName(FileName)
         End If
 
         fbd.Filter = My.Resources.String5

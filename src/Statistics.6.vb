@@ -18,11 +18,11 @@ Partial Public Class Statistics
         If LineCount > LineUpdateCount Then
 
             ' While this menu item is checked, the existing points are kept and new rows are
-            ' appended to them. Otherwise every series is cleared before the rows from ChartCount
-            ' onward are added.
+            ' appended to them. Otherwise every series is cleared and every row is added again.
             If 計測ToolStripMenuItem.Checked Then
                 GoTo Skip
             End If
+            ChartCount = 0
             ' All 32 series are reset, whether or not they are used. This puts every marker back
             ' to the small size, so enlarged NG markers from earlier data do not stay on screen.
             For j = 1 To 32
@@ -59,8 +59,8 @@ Skip:
                     If ShotNGJudge(l) = "NG" Then '行全体をNG判定
                         StatisticsChartControl1.Chart1.Series("Series" & i).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
                         ' Points(l) assumes the series held exactly l points before this Add, so
-                        ' that the point index matches the row index. If the series was cleared
-                        ' while ChartCount was above 0, that no longer holds.
+                        ' that the point index matches the row index. Clearing the series sets
+                        ' ChartCount to 0 above, which keeps that true.
                         StatisticsChartControl1.Chart1.Series("Series" & i).Points(l).MarkerSize = 5
                         StatisticsChartControl1.Chart1.Series("Series" & i).Points(l).MarkerColor = Color.Crimson
                     End If

@@ -155,11 +155,11 @@ Public Class StatisticsChartControl
                 StDev = Math.Sqrt(dataArrayList.Select(Function(v) (v - Avg) ^ 2).Sum / dataArrayList.Count)
                 ' Sum times Interval is a rectangle-rule integral. Example: values 1, 2, 3 with
                 ' Interval 0.5 give 3.
-                DataGridViewStatistics.Rows.Add(True, j, Avg, dataArrayList.Max, dataArrayList.Min, StDev, dataArrayList.Max, dataArrayList.Sum * Interval)
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, dataArrayList.Max, dataArrayList.Min, StDev, dataArrayList.Max, dataArrayList.Sum * Interval)
             ElseIf dataArrayList.Length = 0 Then
                 Dim Avg As Double = 0
                 StDev = 0
-                DataGridViewStatistics.Rows.Add(True, j, Avg, StDev)
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, StDev)
             End If
             Chart1.ApplyPaletteColors()
             DataGridViewStatistics(1, j - 1).Style.BackColor = Chart1.Series("Series" & j).Color
@@ -244,6 +244,7 @@ Public Class StatisticsChartControl
 
             If FCursor.Position <= 0 Then
                 FCursor.Position = 1 '最小が0になるから
+                ChartCursorPositon = 1
             End If
             If FCursor.Position >= LogShotNo.Count Then
                 FCursor.Position = LogShotNo.Count  'データ数を超えない

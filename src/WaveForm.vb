@@ -130,6 +130,8 @@ Public Class WaveForm
         'テキストを読み込む
         Dim sr As New IO.StreamReader(fs1, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Dim datastr As String = sr.ReadToEnd()
+        sr.Close()
+        fs1.Close()
         Dim rowdata As Array = Split(datastr, vbCrLf)
         Dim MaxRow As Integer
         Dim RowTimerArray As Array
@@ -206,8 +208,8 @@ Public Class WaveForm
                 StatisticsChartControl1.Chart1.Series("Series" & col).Points.AddXY(CDbl(chdata(0)), Maxdata)
                 graphday(col).Add(Maxdata)
             Next
-            ' The first data row (index 4) gets shot number 1.
-            ShotNo.Add(CInt(row - 3))
+            ' The first data row (index 4) gets shot number 1. An empty last line is no shot.
+            If rowdata(row) <> "" Then ShotNo.Add(CInt(row - 3))
         Next
         With StatisticsChartControl1.Chart1.ChartAreas(0)
             .AxisX.ScaleView.Position = 0
@@ -217,8 +219,6 @@ Public Class WaveForm
         StatisticsChartControl1.TableUpdateInteg(graphday, intervalx)
         StatisticsChartControl1.Filename = filename
         StatisticsChartControl1.SetShotNo(ShotNo)
-        sr.Close()
-        fs1.Close()
         Me.Text = IO.Path.GetFileNameWithoutExtension(filename)
     End Sub
 

@@ -28,12 +28,14 @@ Public Class ProcessTests
     ''' <summary>
     ''' P1 and P2: the log's integral and peak charts, and from Settings/Line1.xml (2.5 s, 10 shots)
     ''' the progress (3 OK of 10), operating rate (2 s x 5 lines over 90 s), defect rate (1 NG of 4)
-    ''' and completion time (2 s x 7 left / 0.75 = 19 s: 0 h 1 min).
+    ''' and completion time (2 s x 7 left / 0.75 = 19 s: 0 h 1 min); the same shots across a month
+    ''' end give the same operating rate.
     ''' </summary>
     <Fact>
     Public Sub LoadShowsChartsAndProductionProgress()
         Ui.Run(Sub()
-                   Dim f As ProcessForm = Open()
+                   Dim log As String = Nothing
+                   Dim f As ProcessForm = Open(log)
                    With f.StatisticsChartControl2.Chart1.Series("Series2").Points
                        Assert.Equal(4, .Count)
                        Assert.Equal(12.4, .Item(3).YValues(0))
@@ -49,12 +51,38 @@ Public Class ProcessTests
                    Assert.Equal({30.0, 70}, {f.Chart2.Series(0).Points(0).YValues(0), f.Chart2.Series(0).Points(1).YValues(0)})
                    Assert.Equal(R.String103 & "0" & R.String104 & "1" & R.String105, f.Label11.Text)
                    Assert.True(f.Chart4.Titles(0).Visible)
+                   Dim crossing As String = IO.Path.Combine(IO.Path.GetDirectoryName(log), "Line1_B_240430.csv")
+                   IO.File.WriteAllText(crossing, IO.File.ReadAllText(log).Replace("2024/05/01 08:00:", "2024/04/30 23:59:").Replace("2024/05/01 08:01:", "2024/05/01 00:00:"))
+                   Ui.Answering(Sub() f.読込ToolStripMenuItem.PerformClick(), Ui.OpenFile(crossing))
+                   Assert.Equal("11%", f.Label8.Text)
+               End Sub)
+    End Sub
+
+    ''' <summary>P1 error paths: a log without shots is refused, and one without its settings file loads without progress.</summary>
+    <Fact>
+    Public Sub LoadWithoutShotsOrSettingsFileShowsNoProgress()
+        Ui.Run(Sub()
+                   Dim log As String = Nothing
+                   Dim f As ProcessForm = Open(log)
+                   Dim empty As String = IO.Path.Combine(IO.Path.GetDirectoryName(log), "Line1_B_240501.csv")
+                   IO.File.WriteAllText(empty, IO.File.ReadAllLines(log)(0) & vbCrLf)
+                   Dim shown As New List(Of String)
+                   Ui.Answering(Sub() f.読込ToolStripMenuItem.PerformClick(), Ui.OpenFile(empty), Ui.Reply("OK", shown))
+                   Assert.Equal(R.String7 & empty & R.String8 & vbCrLf & R.String9, shown(0))
+                   Dim other As String = log.Replace("Line1_abcdefgh", "Line2_abcdefgh")
+                   IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(other))
+                   IO.File.Copy(log, other)
+                   Ui.Answering(Sub() f.読込ToolStripMenuItem.PerformClick(), Ui.OpenFile(other))
+                   Assert.Equal(R.設定ファイル & ":Line2", f.SettingFileNameLabel.Text)
+                   Assert.Equal(4, f.StatisticsChartControl2.Chart1.Series("Series1").Points.Count)
+                   Assert.True(f.ProcessON)
                End Sub)
     End Sub
 
     ''' <summary>
     ''' P3: 更新 takes a settings file by hand: 5 s and 4 shots give 75 % progress, 28 % operating
-    ''' rate, and with 3 of 4 made the completion label; a schedule already met shows it done.
+    ''' rate, and with 3 of 4 made the completion label; a schedule already met shows it done; in
+    ''' 計測 the log is followed on.
     ''' </summary>
     <Fact>
     Public Sub UpdateButtonRecomputesFromAChosenSettingsFile()
@@ -72,6 +100,9 @@ Public Class ProcessTests
                    Ui.Answering(Sub() f.UpdateButton.PerformClick(), Ui.OpenFile(other))
                    Assert.Equal(R.String103 & R.String106, f.Label11.Text)
                    Assert.Equal(Color.Chartreuse, f.Label11.BackColor)
+                   f.計測ToolStripMenuItem.PerformClick()
+                   Ui.Answering(Sub() f.UpdateButton.PerformClick(), Ui.OpenFile(other))
+                   Assert.True(f.Timer1.Enabled)
                End Sub)
     End Sub
 

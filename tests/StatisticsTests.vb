@@ -137,6 +137,11 @@ Public Class StatisticsTests
                    Assert.Equal({3.0}, positions())
                    Key(f, Keys.Left)
                    Assert.Equal({2.0}, positions())
+                   ' With the X axis from 0, a click left of the first shot stands at shot 1.
+                   f.StatisticsChartControl3.Chart1.ChartAreas(0).AxisX.Minimum = 0
+                   Ui.Drag(f.StatisticsChartControl3.Chart1, 0.05, 0.05)
+                   Assert.Equal({1.0}, positions())
+                   Assert.Equal("1", f.ToolStripStatusLabel4.Text)
                    ' A row header picks channel 1 (avg 31.25, sigma 0.112): Up finds shot 4, Down shot 1.
                    Dim grid As DataGridView = f.StatisticsChartControl3.DataGridViewStatistics
                    Dim header As Rectangle = grid.GetCellDisplayRectangle(-1, 0, False)
@@ -236,6 +241,16 @@ Public Class StatisticsTests
                    Assert.False(f.StatisticsChartControl5.Visible)
                    Assert.True(f.StatisticsChartControl6.Visible)
                    Assert.False(Settings.CheckBox5)
+                   ' Three charts in two columns take two rows of the panel.
+                   f.列表示ToolStripMenuItem1.PerformClick()
+                   Ui.Answering(Sub() f.設定ToolStripMenuItem.PerformClick(),
+                                Sub(d)
+                                    For i As Integer = 4 To 12
+                                        CType(d.Controls.Find("CheckBox" & i, True)(0), CheckBox).Checked = False
+                                    Next
+                                    Ui.Press(d, "OK")
+                                End Sub)
+                   Assert.Equal(CInt(f.FlowLayoutPanel1.Height / 2 - 9), f.StatisticsChartControl3.Height)
                End Sub)
     End Sub
 
