@@ -904,8 +904,8 @@ Public Class ProcessForm
         totalhour = hour - starthour
         totalminute = minute - startminute
         totalsecond = second - startsecond
-        ' The span runs from the first shot's date and time to the last one's. Example: 08:00:00 to 10:30:00 on the same day gives 9000 s, and 3000 s of that
-        ' is a 33% operating rate.
+        ' The span runs from the first shot's date and time to the last one's. Example: 08:00:00
+        ' to 10:30:00 on the same day gives 9000 s, and 3000 s of that is a 33% operating rate.
         TotalTime = DateDiff(DateInterval.Second, ProcessDateTime(0), ProcessDateTime(ProcessDateTime.Count - 1))
         Operatingrate = CInt(Math.Round(INTOperatingTime / TotalTime * 100, 1))
         If Operatingrate > 100 Then

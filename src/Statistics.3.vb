@@ -336,7 +336,8 @@ Partial Public Class Statistics
         'ライブ中タイマーストップ
         Timer1.Enabled = False
         ' The file is opened read-only with FileShare.ReadWrite, so another process may keep
-        ' writing to the log while it is read here. The stream that the open opened is closed first.
+        ' writing to the log while it is read here. A stream left open by the file open is closed
+        ' first.
         If fs IsNot Nothing Then fs.Close()
         fs = New FileStream(FileName, FileMode.Open, _
           FileAccess.Read, FileShare.ReadWrite)
