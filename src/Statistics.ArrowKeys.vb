@@ -5,7 +5,7 @@ Partial Public Class Statistics
     ''' Arrow keys stand in for the four buttons: Left runs Button1, Right Button2, Down Button3 and
     ''' Up Button4. Other keys pass through untouched.
     ''' </summary>
-    Private Sub Form1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Statistics_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Console.Write(e.KeyValue)
         ' KeyValue holds only the key code, so an arrow pressed with Shift, Ctrl or Alt still
         ' matches these cases.

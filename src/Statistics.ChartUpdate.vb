@@ -10,9 +10,9 @@ Partial Public Class Statistics
     ''' </summary>
     Private Sub ChartUpdate()
         Dim j As Integer
-        ' If no loop below adds a row, t stays at ChartCount, so ChartCount still moves forward by
-        ' one at the end.
-        Dim t As Integer = ChartCount
+        ' If no loop below adds a row, lastRow stays at ChartCount, so ChartCount still moves
+        ' forward by one at the end.
+        Dim lastRow As Integer = ChartCount
 
         '最新のデータに更新します
         If LineCount > LineUpdateCount Then
@@ -64,9 +64,9 @@ Skip:
                         StatisticsChartControl1.Chart1.Series("Series" & i).Points(l).MarkerSize = 5
                         StatisticsChartControl1.Chart1.Series("Series" & i).Points(l).MarkerColor = Color.Crimson
                     End If
-                    ' t records the last row index added. Whichever loop runs last decides the new
-                    ' ChartCount.
-                    t = l
+                    ' lastRow records the last row index added. Whichever loop runs last decides the
+                    ' new ChartCount.
+                    lastRow = l
                 Next l
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -95,7 +95,7 @@ Skip2:
                         StatisticsChartControl2.Chart1.Series("Series" & i).Points(m).MarkerColor = Color.Crimson
 
                     End If
-                    t = m
+                    lastRow = m
                 Next m
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -119,7 +119,7 @@ Skip3:
                         StatisticsChartControl3.Chart1.Series("Series" & i).Points(n).MarkerSize = 5
                         StatisticsChartControl3.Chart1.Series("Series" & i).Points(n).MarkerColor = Color.Crimson
                     End If
-                    t = n
+                    lastRow = n
                 Next n
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -143,7 +143,7 @@ Skip4:
                         StatisticsChartControl4.Chart1.Series("Series" & i).Points(o).MarkerSize = 5
                         StatisticsChartControl4.Chart1.Series("Series" & i).Points(o).MarkerColor = Color.Crimson
                     End If
-                    t = o
+                    lastRow = o
                 Next o
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -167,7 +167,7 @@ Skip5:
                         StatisticsChartControl5.Chart1.Series("Series" & i).Points(p).MarkerSize = 5
                         StatisticsChartControl5.Chart1.Series("Series" & i).Points(p).MarkerColor = Color.Crimson
                     End If
-                    t = p
+                    lastRow = p
                 Next p
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -191,7 +191,7 @@ Skip6:
                         StatisticsChartControl6.Chart1.Series("Series" & i).Points(q).MarkerSize = 5
                         StatisticsChartControl6.Chart1.Series("Series" & i).Points(q).MarkerColor = Color.Crimson
                     End If
-                    t = q
+                    lastRow = q
                 Next q
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -215,7 +215,7 @@ Skip7:
                         StatisticsChartControl7.Chart1.Series("Series" & i).Points(r).MarkerSize = 5
                         StatisticsChartControl7.Chart1.Series("Series" & i).Points(r).MarkerColor = Color.Crimson
                     End If
-                    t = r
+                    lastRow = r
                 Next r
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -239,7 +239,7 @@ Skip8:
                         StatisticsChartControl8.Chart1.Series("Series" & i).Points(s).MarkerSize = 5
                         StatisticsChartControl8.Chart1.Series("Series" & i).Points(s).MarkerColor = Color.Crimson
                     End If
-                    t = s
+                    lastRow = s
                 Next s
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -263,7 +263,7 @@ Skip9:
                         StatisticsChartControl9.Chart1.Series("Series" & i).Points(u).MarkerSize = 5
                         StatisticsChartControl9.Chart1.Series("Series" & i).Points(u).MarkerColor = Color.Crimson
                     End If
-                    t = u
+                    lastRow = u
                 Next u
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -287,7 +287,7 @@ Skip10:
                         StatisticsChartControl10.Chart1.Series("Series" & i).Points(v).MarkerSize = 5
                         StatisticsChartControl10.Chart1.Series("Series" & i).Points(v).MarkerColor = Color.Crimson
                     End If
-                    t = v
+                    lastRow = v
                 Next v
             Next i
             If 計測ToolStripMenuItem.Checked Then
@@ -311,7 +311,7 @@ Skip11:
                         StatisticsChartControl11.Chart1.Series("Series" & i).Points(w).MarkerSize = 5
                         StatisticsChartControl11.Chart1.Series("Series" & i).Points(w).MarkerColor = Color.Crimson
                     End If
-                    t = w
+                    lastRow = w
                 Next w
             Next i
 
@@ -322,14 +322,14 @@ Skip11:
                     StatisticsChartControl12.Chart1.Series("Series1").Points.Clear()
                 End If
                 StatisticsChartControl12.Chart1.Series("Series1").Points.Add(Interval(m))
-                ' Interval is the last list to set t when it has new rows, so its length usually
-                ' decides ChartCount.
-                t = m
+                ' Interval is the last list to set lastRow when it has new rows, so its length
+                ' usually decides ChartCount.
+                lastRow = m
             Next m
 
-            ' Example: with ChartCount = 0 and 50 Interval rows, t ends at 49 and ChartCount
+            ' Example: with ChartCount = 0 and 50 Interval rows, lastRow ends at 49 and ChartCount
             ' becomes 50. The next call then starts at row 50.
-            ChartCount = t + 1
+            ChartCount = lastRow + 1
 
 
             '再描画の為各P.Uのcount配列の最後を現在のカウント数に合わせ、次の取得と同時に描画されるようにする

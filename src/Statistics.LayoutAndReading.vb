@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class Statistics
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub Statistics_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
         ' The first two grid columns of chart 12 are hidden.
         StatisticsChartControl12.DataGridViewStatistics.Columns(0).Visible = False
@@ -176,9 +176,9 @@ Partial Public Class Statistics
         ' Chart 1 is the selection until the user picks another.
         LastSelection = StatisticsChartControl1
 
-        Dim _Info As System.Diagnostics.FileVersionInfo
-        _Info = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
-        ToolStripStatusLabel6.Text = "Version" & _Info.ProductVersion.ToString()
+        Dim versionInfo As System.Diagnostics.FileVersionInfo
+        versionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
+        ToolStripStatusLabel6.Text = "Version" & versionInfo.ProductVersion.ToString()
         ' Each chart's saved visibility comes from the matching CheckBox1 to CheckBox12 setting.
         ' These lookups by name have the same naming rule as the layout code.
         FlowLayoutPanel1.Controls("StatisticsChartControl" & 1.ToString).Visible = My.Settings.CheckBox1
@@ -237,15 +237,15 @@ Partial Public Class Statistics
         Select Case FormColumns
             Case 1
                 '１列が選ばれたとき、各チャートで１列に表示するための設定
-                Dim sat As Int32
-                For sat = 1 To 12
+                Dim chartNumber As Int32
+                For chartNumber = 1 To 12
                     Dim StatisticsChartControl As StatisticsChartControl
 
 
                     ' Charts are found by the name "StatisticsChartControl" plus 1 to 12. Renaming
                     ' a chart or moving it out of FlowLayoutPanel1 makes this lookup return
                     ' Nothing, and the next line then fails.
-                    StatisticsChartControl = FlowLayoutPanel1.Controls("StatisticsChartControl" & sat.ToString)
+                    StatisticsChartControl = FlowLayoutPanel1.Controls("StatisticsChartControl" & chartNumber.ToString)
 
                     ' In one-column mode every chart ends its own row, visible or not.
                     FlowLayoutPanel1.SetFlowBreak(StatisticsChartControl, True)
@@ -257,12 +257,12 @@ Partial Public Class Statistics
                 Next
             Case 2
                 '２列が選ばれたとき、各チャートで２列に表示するための設定
-                Dim sat As Int32
-                For sat = 1 To 12
+                Dim chartNumber As Int32
+                For chartNumber = 1 To 12
                     Dim StatisticsChartControl As StatisticsChartControl
 
 
-                    StatisticsChartControl = FlowLayoutPanel1.Controls("StatisticsChartControl" & sat.ToString)
+                    StatisticsChartControl = FlowLayoutPanel1.Controls("StatisticsChartControl" & chartNumber.ToString)
                     If StatisticsChartControl.Visible = True Then
                         visibleForms = visibleForms + 1
                         'チェックボックスがチェックされていて表示すべきグラフの数をカウント
@@ -285,10 +285,10 @@ Partial Public Class Statistics
         ' the row count, so nothing is added.
         If FlowHeight * FormColumns < visibleForms Then FlowHeight = FlowHeight + 1
 
-        Dim Formstern As Int32
+        Dim attempt As Int32
         ' Drops rows until each row is at least MinimumHeight tall. The loop runs at most
         ' FlowHeight - 1 times, so FlowHeight never falls below 1.
-        For Formstern = 1 To FlowHeight - 1
+        For attempt = 1 To FlowHeight - 1
             If (Me.Height / FlowHeight) >= MinimumHeight Then
                 Exit For
             End If
@@ -323,14 +323,14 @@ Partial Public Class Statistics
     ''' <summary>
     ''' Every resize of the form recomputes rows, flow breaks and chart sizes.
     ''' </summary>
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Statistics_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         StatisticsForm_Resize()
     End Sub
     '文字列を取得
     Private Sub ReadSr()
         ' Remembers whether the timer was running, so the timer is restored to that state at the
         ' end and is not switched on when it was off.
-        Dim LightDot As Boolean = Timer1.Enabled
+        Dim timerWasEnabled As Boolean = Timer1.Enabled
 
         Dim LineCount_Local As Integer
         'ライブ中タイマーストップ
@@ -346,23 +346,20 @@ Partial Public Class Statistics
 
         LineCount_Local = 0
         'csvのまだ読んでいない所まで先に進む
-        Dim str_first As String = String.Empty
         Dim sw As New Stopwatch()
         sw.Start()
-        Dim upline As Double
-        upline = My.Settings.memoryupline1
         ' LineCount is kept between calls. Lines before it were parsed by an earlier call and are
         ' only skipped. Once the local counter reaches it, both advance together, so every later
         ' line is parsed. If the file now has fewer lines than LineCount, no line is parsed.
         While sr.Peek >= 0
 
             If LineCount = LineCount_Local Then
-                Dim ParameterName As String
-                ParameterName = sr.ReadLine
+                Dim line As String
+                line = sr.ReadLine
                 If FileName <> "" Then
                     ' A line containing "DateTime" starts a new block, so every per-channel
                     ' counter goes back to zero before that line is handed to DataLineRead.
-                    If ParameterName Like "*DateTime*" Then
+                    If line Like "*DateTime*" Then
                         CH_errorcount = 0
                         CH_integralcount = 0
                         CH_peakcount = 0
@@ -377,7 +374,7 @@ Partial Public Class Statistics
                         CH_FallingTimecount = 0
                         CH_maxcount = 0
                     End If
-                    DataLineRead(ParameterName)
+                    DataLineRead(line)
                 End If
 
 
@@ -397,10 +394,7 @@ Partial Public Class Statistics
 
         'パラメータ１のグラフの設定
 
-        Dim Statistics As StatisticsChartControl
-
-        Statistics = StatisticsChartControl1
-        With Statistics
+        With StatisticsChartControl1
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -408,8 +402,7 @@ Partial Public Class Statistics
             .SetChartData(PkPrs)
         End With
 
-        Statistics = StatisticsChartControl2
-        With Statistics
+        With StatisticsChartControl2
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -418,8 +411,7 @@ Partial Public Class Statistics
 
         End With
 
-        Statistics = StatisticsChartControl3
-        With Statistics
+        With StatisticsChartControl3
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -428,8 +420,7 @@ Partial Public Class Statistics
 
         End With
 
-        Statistics = StatisticsChartControl4
-        With Statistics
+        With StatisticsChartControl4
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -437,8 +428,7 @@ Partial Public Class Statistics
             .SetChartData(EjctDat)
 
         End With
-        Statistics = StatisticsChartControl5
-        With Statistics
+        With StatisticsChartControl5
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -447,8 +437,7 @@ Partial Public Class Statistics
 
         End With
 
-        Statistics = StatisticsChartControl6
-        With Statistics
+        With StatisticsChartControl6
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -456,8 +445,7 @@ Partial Public Class Statistics
             .SetChartData(IntegPkDat)
         End With
 
-        Statistics = StatisticsChartControl7
-        With Statistics
+        With StatisticsChartControl7
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -465,8 +453,7 @@ Partial Public Class Statistics
             .SetChartData(Interval)
         End With
 
-        Statistics = StatisticsChartControl8
-        With Statistics
+        With StatisticsChartControl8
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -474,8 +461,7 @@ Partial Public Class Statistics
             .SetChartData(SectionAve)
         End With
 
-        Statistics = StatisticsChartControl9
-        With Statistics
+        With StatisticsChartControl9
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -483,8 +469,7 @@ Partial Public Class Statistics
             .SetChartData(SectionInteg1)
         End With
 
-        Statistics = StatisticsChartControl10
-        With Statistics
+        With StatisticsChartControl10
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -492,8 +477,7 @@ Partial Public Class Statistics
             .SetChartData(SectionInteg2)
         End With
 
-        Statistics = StatisticsChartControl11
-        With Statistics
+        With StatisticsChartControl11
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -501,8 +485,7 @@ Partial Public Class Statistics
             .SetChartData(RiseTime)
         End With
 
-        Statistics = StatisticsChartControl12
-        With Statistics
+        With StatisticsChartControl12
             .IntervalX = 1
             .Filename = FileName
             .SetShotNo(ShotNo)
@@ -516,21 +499,21 @@ Partial Public Class Statistics
         sr.Close()
         fs.Close()
         'ライブだったら再びタイマースタート
-        Timer1.Enabled = LightDot
+        Timer1.Enabled = timerWasEnabled
     End Sub
     Public Function FileNameDate(ByVal Logfilename As String) As String
 
-        Dim strSliptedPath_Buff() As String
-        Dim strSliptedPath_sec As String
-        Dim TestString As String
+        Dim nameParts() As String
+        Dim datePart As String
+        Dim baseName As String
         ' Uses the last "_"-separated part of the file name without its extension. Its first six
         ' characters are read as yymmdd and returned as "20yy/mm/dd". With no "_" the whole name
         ' is used.
-        TestString = System.IO.Path.GetFileNameWithoutExtension(Logfilename)
-        strSliptedPath_Buff = TestString.Split("_")
-        strSliptedPath_sec = strSliptedPath_Buff(strSliptedPath_Buff.Length - 1)
+        baseName = System.IO.Path.GetFileNameWithoutExtension(Logfilename)
+        nameParts = baseName.Split("_")
+        datePart = nameParts(nameParts.Length - 1)
         ' Mid returns a shorter or empty piece instead of failing when the part has fewer than six
         ' characters.
-        FileNameDate = "20" & Mid(strSliptedPath_sec, 1, 2) & "/" & Mid(strSliptedPath_sec, 3, 2) & "/" & Mid(strSliptedPath_sec, 5, 2)
+        FileNameDate = "20" & Mid(datePart, 1, 2) & "/" & Mid(datePart, 3, 2) & "/" & Mid(datePart, 5, 2)
     End Function
 End Class

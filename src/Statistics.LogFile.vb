@@ -14,8 +14,8 @@ Partial Public Class Statistics
     ''' </summary>
     Private Sub DataLineRead(line As String)
         Dim PkPrsCount As Integer = 1
+        Dim IntegPkDatCount As Integer = 1
         Dim PkTimeCount As Integer = 1
-        Dim TsecDatCount As Integer = 1
         Dim EjctDatCount As Integer = 1
         Dim IntegDatCount As Integer = 1
         Dim SectionAveCount As Integer = 1
@@ -24,61 +24,61 @@ Partial Public Class Statistics
         Dim PointMoniCount As Integer = 1
         Dim RiseTimeCount As Integer = 1
         Dim FalltimeCount As Integer = 1
-        Dim ModuleNumber_modeC As Integer = 0
-        Dim arry As Array 'Split使う
-        Dim size As Integer
-        Dim tempch As String
+        Dim shotLine As Integer = 0
+        Dim cells As Array 'Split使う
+        Dim cellCount As Integer
+        Dim cell As String
         If line Like "*DateTime*" Then
-            Dim arry2 As Array
-            Dim size2 As Integer
-            arry2 = Split(line, ",")
-            size2 = arry2.Length
-            For j = 0 To size2 - 1
-                tempch = arry2(j)
-                If Trim(tempch) = "" Then
-                    tempch = "0"
+            Dim headerCells As Array
+            Dim headerCellCount As Integer
+            headerCells = Split(line, ",")
+            headerCellCount = headerCells.Length
+            For j = 0 To headerCellCount - 1
+                cell = headerCells(j)
+                If Trim(cell) = "" Then
+                    cell = "0"
                 End If
                 ' The suffix tests run in this order on purpose. "peak_integral" and
                 ' "section_integral" also end in "integral", so they must be caught before the
                 ' "*integral" test would claim them.
                 CH_maxcount = 0
-                If tempch Like "*error" Then
+                If cell Like "*error" Then
                     CH_errorcount += 1
-                ElseIf tempch Like "*peak_integral" Then
+                ElseIf cell Like "*peak_integral" Then
                     CH_peak_integralcount += 1
                     CH_maxcount = CH_peak_integralcount
-                ElseIf tempch Like "*peak_time" Then
+                ElseIf cell Like "*peak_time" Then
                     CH_peak_timecount += 1
                     CH_maxcount = CH_peak_timecount
-                ElseIf tempch Like "*section_average" Then
+                ElseIf cell Like "*section_average" Then
                     CH_section_averagecount += 1
                     CH_maxcount = CH_section_averagecount
-                ElseIf tempch Like "*section_integral" Then
+                ElseIf cell Like "*section_integral" Then
                     CH_section_integral1count += 1
                     CH_maxcount = CH_section_integral1count
-                ElseIf tempch Like "*section_integral_1" Then
+                ElseIf cell Like "*section_integral_1" Then
                     CH_section_integral1count += 1
                     CH_maxcount = CH_section_integral1count
-                ElseIf tempch Like "*section_integral_2" Then
+                ElseIf cell Like "*section_integral_2" Then
                     CH_section_integral2count += 1
                     CH_maxcount = CH_section_integral2count
                     '24行で追加した2019/08/14
-                ElseIf tempch Like "*integral" Then
+                ElseIf cell Like "*integral" Then
                     CH_integralcount += 1
                     CH_maxcount = CH_integralcount
-                ElseIf tempch Like "*peak" Then
+                ElseIf cell Like "*peak" Then
                     CH_peakcount += 1
                     CH_maxcount = CH_peakcount
-                ElseIf tempch Like "*pointMonitor" Then
+                ElseIf cell Like "*pointMonitor" Then
                     CH_pointMonitorcount += 1
                     CH_maxcount = CH_pointMonitorcount
-                ElseIf tempch Like "*eject_Monitor" Then
+                ElseIf cell Like "*eject_Monitor" Then
                     CH_eject_Monitorcount += 1
                     CH_maxcount = CH_eject_Monitorcount
-                ElseIf tempch Like "*RisingTime" Then
+                ElseIf cell Like "*RisingTime" Then
                     CH_RisingTimecount += 1
                     CH_maxcount = CH_RisingTimecount
-                ElseIf tempch Like "*FallingTime" Then
+                ElseIf cell Like "*FallingTime" Then
                     CH_FallingTimecount += 1
                     CH_maxcount = CH_FallingTimecount
                 Else
@@ -92,12 +92,13 @@ Partial Public Class Statistics
                     CH_MaxcountLog = CH_maxcount
                 End If
             Next
-            ' The header holds no shot values. Since size is still 0, the loop below does nothing.
-            ModuleNumber_modeC = 0
+            ' The header holds no shot values. Since cellCount is still 0, the loop below does
+            ' nothing.
+            shotLine = 0
         Else
-            arry = Split(line, ",")
-            size = arry.Length
-            ModuleNumber_modeC = 1
+            cells = Split(line, ",")
+            cellCount = cells.Length
+            shotLine = 1
             ' Eight channels per module: 9 to 16 channels give 2 modules, 17 to 24 give 3, and 25
             ' to 32 give 4. The ModuleNumber checks let the value only go up, and counts above 32
             ' change nothing.
@@ -110,18 +111,18 @@ Partial Public Class Statistics
             End If
         End If
 
-        For i = 0 To size - 1
-            If (ModuleNumber_modeC <> 0) Then
-                tempch = arry(i)
-                If Trim(tempch) = "" Then
-                    tempch = "0"
+        For i = 0 To cellCount - 1
+            If (shotLine <> 0) Then
+                cell = cells(i)
+                If Trim(cell) = "" Then
+                    cell = "0"
                 End If
 
                 Select Case i
                     Case 0
-                        Dim DateTime_datetime As Date
-                        If Date.TryParse(tempch, DateTime_datetime) Then
-                            Me.DateTime.Add(CDate(tempch))
+                        Dim workdate As Date
+                        If Date.TryParse(cell, workdate) Then
+                            Me.DateTime.Add(CDate(cell))
                         Else
                             ' The user is asked once per file. Yes stops further prompts. No
                             ' clears FileName and returns, so nothing from this row is stored.
@@ -138,29 +139,29 @@ Partial Public Class Statistics
 
                             ' The text is taken to start with two minute digits. When the minutes
                             ' drop below the previous row's, the hour advances. For example, 59:40
-                            ' followed by 00:15 moves temphh from 0 to 1, giving 0:59:40 and then
-                            ' 1:00:15 on the date from FileNameDate(FileName).
-                            If CInt(tempch.Substring(0, 2)) < tempMM Then
-                                temphh += 1
+                            ' followed by 00:15 moves inferredHour from 0 to 1, giving 0:59:40 and
+                            ' then 1:00:15 on the date from FileNameDate(FileName).
+                            If CInt(cell.Substring(0, 2)) < previousMinute Then
+                                inferredHour += 1
                             End If
-                            Me.DateTime.Add(CDate(FileNameDate(FileName) & " " & temphh & ":" & tempch))
-                            tempMM = CInt(tempch.Substring(0, 2))
+                            Me.DateTime.Add(CDate(FileNameDate(FileName) & " " & inferredHour & ":" & cell))
+                            previousMinute = CInt(cell.Substring(0, 2))
                         End If
                     Case 1
                         ' Interval and shot number are also kept in the public Process lists.
-                        Interval.Add(CDbl(tempch))
-                        ProcessInterval.Add(CDbl(tempch))
+                        Interval.Add(CDbl(cell))
+                        ProcessInterval.Add(CDbl(cell))
                     Case 2
-                        ShotNo.Add(CInt(tempch))
-                        ProcessShotNo.Add(CInt(tempch))
+                        ShotNo.Add(CInt(cell))
+                        ProcessShotNo.Add(CInt(cell))
                     Case 3
                         ' Columns 4 to 6 have no case and are not read.
-                        ShotNGJudge.Add(tempch)
+                        ShotNGJudge.Add(cell)
 
-                    Case 7 To size
+                    Case 7 To cellCount
                         ' Cells ending in "h" or equal to "-" are skipped without advancing any
                         ' counter, so the next value fills that channel slot.
-                        If tempch Like "*h" Or tempch Like "-" Then
+                        If cell Like "*h" Or cell Like "-" Then
                             Continue For
                         Else
 
@@ -173,50 +174,50 @@ Partial Public Class Statistics
                             ' menu handler. CDbl throws on a value that is not a number.
                             If IntegDatCount <= CH_integralcount Then
                                 CHindexcount = IntegDatCount
-                                Me.IntegDat(CHindexcount).Add(CDbl(tempch))
-                                ProcessIntegDat(CHindexcount).Add(CDbl(tempch))
+                                Me.IntegDat(CHindexcount).Add(CDbl(cell))
+                                ProcessIntegDat(CHindexcount).Add(CDbl(cell))
                                 IntegDatCount += 1
                             ElseIf PkPrsCount <= CH_peakcount Then
                                 CHindexcount = PkPrsCount
-                                PkPrs(PkPrsCount).Add(CDbl(tempch))
-                                ProcessPkPrs(CHindexcount).Add(CDbl(tempch))
+                                PkPrs(PkPrsCount).Add(CDbl(cell))
+                                ProcessPkPrs(CHindexcount).Add(CDbl(cell))
                                 PkPrsCount += 1
-                            ElseIf PkTimeCount <= CH_peak_integralcount Then
-                                CHindexcount = PkTimeCount
-                                IntegPkDat(CHindexcount).Add(CDbl(tempch))
-                                PkTimeCount += 1
+                            ElseIf IntegPkDatCount <= CH_peak_integralcount Then
+                                CHindexcount = IntegPkDatCount
+                                IntegPkDat(CHindexcount).Add(CDbl(cell))
+                                IntegPkDatCount += 1
 
-                            ElseIf TsecDatCount <= CH_peak_timecount Then
-                                CHindexcount = TsecDatCount
-                                PkTime(CHindexcount).Add(CDbl(tempch))
-                                TsecDatCount += 1
+                            ElseIf PkTimeCount <= CH_peak_timecount Then
+                                CHindexcount = PkTimeCount
+                                PkTime(CHindexcount).Add(CDbl(cell))
+                                PkTimeCount += 1
                             ElseIf SectionAveCount <= CH_section_averagecount Then
                                 CHindexcount = SectionAveCount
-                                SectionAve(CHindexcount).Add(CDbl(tempch))
+                                SectionAve(CHindexcount).Add(CDbl(cell))
                                 SectionAveCount += 1
                             ElseIf SectionInteg1Count <= CH_section_integral1count Then
                                 CHindexcount = SectionInteg1Count
-                                SectionInteg1(CHindexcount).Add(CDbl(tempch))
+                                SectionInteg1(CHindexcount).Add(CDbl(cell))
                                 SectionInteg1Count += 1
                             ElseIf SectionInteg2Count <= CH_section_integral2count Then
                                 CHindexcount = SectionInteg2Count
-                                SectionInteg2(CHindexcount).Add(CDbl(tempch))
+                                SectionInteg2(CHindexcount).Add(CDbl(cell))
                                 SectionInteg2Count += 1
                             ElseIf PointMoniCount <= CH_pointMonitorcount Then
                                 CHindexcount = PointMoniCount
-                                PointMoni(CHindexcount).Add(CDbl(tempch))
+                                PointMoni(CHindexcount).Add(CDbl(cell))
                                 PointMoniCount += 1
                             ElseIf EjctDatCount <= CH_eject_Monitorcount Then
                                 CHindexcount = EjctDatCount
-                                EjctDat(CHindexcount).Add(CDbl(tempch))
+                                EjctDat(CHindexcount).Add(CDbl(cell))
                                 EjctDatCount += 1
                             ElseIf RiseTimeCount <= CH_RisingTimecount Then 'FallingTime追加によって書き換えたよ
                                 CHindexcount = RiseTimeCount
-                                RiseTime(CHindexcount).Add(CDbl(tempch))
+                                RiseTime(CHindexcount).Add(CDbl(cell))
                                 RiseTimeCount += 1
                             ElseIf FalltimeCount <= CH_FallingTimecount Then
                                 CHindexcount = FalltimeCount
-                                Falltime(CHindexcount).Add(CDbl(tempch))
+                                Falltime(CHindexcount).Add(CDbl(cell))
                                 FalltimeCount += 1
                             End If
                         End If
@@ -234,23 +235,23 @@ Partial Public Class Statistics
         ProcessOperationmode = True
         ModuleNumber = 1
         CH_MaxcountLog = 0
-        Dim fbd As New OpenFileDialog
-        fbd.FileName = ""
+        Dim ofd As New OpenFileDialog
+        ofd.FileName = ""
         If FileName = "" Then
             ' The first open starts in MMS_DATA under the user profile.
-            fbd.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
+            ofd.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
         Else
-            fbd.InitialDirectory = Path.GetDirectoryName(FileName)
+            ofd.InitialDirectory = Path.GetDirectoryName(FileName)
         End If
 
-        fbd.Filter = My.Resources.String5
-        fbd.FilterIndex = 1
-        fbd.Title = My.Resources.String6
-        fbd.RestoreDirectory = True
-        fbd.CheckFileExists = True
-        fbd.CheckPathExists = True
-        If fbd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Console.WriteLine(fbd.FileName)
+        ofd.Filter = My.Resources.String5
+        ofd.FilterIndex = 1
+        ofd.Title = My.Resources.String6
+        ofd.RestoreDirectory = True
+        ofd.CheckFileExists = True
+        ofd.CheckPathExists = True
+        If ofd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Console.WriteLine(ofd.FileName)
             ' All series are recreated before reading, so opening a file replaces earlier data
             ' instead of adding to it. Indices 0 to 34 give room for channels 1 to 34.
             Me.DateTime = New ArrayList
@@ -277,11 +278,11 @@ Partial Public Class Statistics
                 ProcessPkPrs(i) = New ArrayList
                 ProcessIntegDat(i) = New ArrayList
             Next
-            FileName = fbd.FileName
+            FileName = ofd.FileName
             If FileName <> "" Then
                 ' Hour inference and the once-per-file prompt restart for each file.
-                temphh = 0
-                tempMM = 0
+                inferredHour = 0
+                previousMinute = 0
                 msgboxvisible = True
                 ' FileShare.ReadWrite lets the log be opened while another process still has it
                 ' open for writing.

@@ -36,8 +36,8 @@ Partial Public Class Statistics
     Private FormColumns As Integer = 1
     Private MinimumHeight As Integer = 100
     Private Connection As Boolean = True
-    Private temphh As Integer = 0
-    Private tempMM As Integer = 0
+    Private inferredHour As Integer = 0
+    Private previousMinute As Integer = 0
     Private msgboxvisible As Boolean = True
     ''' <summary>
     ''' The settings folder is per user, under the local application data folder.
@@ -52,7 +52,6 @@ Partial Public Class Statistics
         ' Measurement mode follows the file live on the timer.
         Timer1.Enabled = True
         Me.Text = My.Resources.MMS計測データ & " " & FileName
-        Dim ExitToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
         計測ToolStripMenuItem.Checked = True
         統計ToolStripMenuItem.Checked = False
         ProcessOperationmode = False
@@ -64,8 +63,6 @@ Partial Public Class Statistics
         Timer1.Enabled = False
         Me.Text = My.Resources.MMS統計データ & " " & Path.GetFileNameWithoutExtension(FileName)
 
-        Dim ExitToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
-        ExitToolStripMenuItem.Checked = True
         統計ToolStripMenuItem.Checked = True
         計測ToolStripMenuItem.Checked = False
         ProcessOperationmode = True
@@ -113,13 +110,13 @@ Partial Public Class Statistics
                 ' twelve charts take the same position.
                 .CursorPositon -= LastSelection.IntervalX
                 If Connection = True Then
-                    Dim temp As StatisticsChartControl
+                    Dim chart As StatisticsChartControl
                     For i As Integer = 1 To 12
-                        temp = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
-                        If temp.CursorPositon = 0 Then
-                            temp.CursorPositon = 1
+                        chart = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
+                        If chart.CursorPositon = 0 Then
+                            chart.CursorPositon = 1
                         End If
-                        temp.CursorPositon = LastSelection.CursorPositon
+                        chart.CursorPositon = LastSelection.CursorPositon
 
                     Next
                 End If
@@ -135,10 +132,10 @@ Partial Public Class Statistics
                 ' all twelve charts take the same position.
                 .CursorPositon += LastSelection.IntervalX
                 If Connection = True Then
-                    Dim temp As StatisticsChartControl
+                    Dim chart As StatisticsChartControl
                     For i As Integer = 1 To 12
-                        temp = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
-                        temp.CursorPositon = LastSelection.CursorPositon
+                        chart = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
+                        chart.CursorPositon = LastSelection.CursorPositon
                     Next
                 End If
             End With
@@ -169,13 +166,13 @@ Partial Public Class Statistics
         Dim selected As StatisticsChartControl = DirectCast(sender, StatisticsChartControl)
         LastSelection = selected
 
-        Dim temp As StatisticsChartControl
+        Dim chart As StatisticsChartControl
         For i As Integer = 1 To 12
-            temp = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
+            chart = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
             ' The sender is skipped so that its view stays the source copied to the other eleven
             ' charts.
-            If temp IsNot selected Then
-                With temp
+            If chart IsNot selected Then
+                With chart
                     With .Chart1.ChartAreas(0)
                         ' Position, size and margin are all copied so that every chart shows the
                         ' same X range.
@@ -194,11 +191,11 @@ Partial Public Class Statistics
         Dim selected As StatisticsChartControl = DirectCast(sender, StatisticsChartControl)
         ' A cursor move also makes its chart LastSelection, for the same reason as a zoom.
         LastSelection = selected
-        Dim temp As StatisticsChartControl
+        Dim chart As StatisticsChartControl
         For i As Integer = 1 To 12
-            temp = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
-            If temp IsNot selected Then
-                With temp
+            chart = FlowLayoutPanel1.Controls("StatisticsChartControl" & i)
+            If chart IsNot selected Then
+                With chart
                     With .Chart1.ChartAreas(0)
                         .CursorX.Position = selected.Chart1.ChartAreas(0).CursorX.Position
                     End With
@@ -231,7 +228,7 @@ Partial Public Class Statistics
         LanguageMsg()
 
     End Sub
-    Private Sub 日本語ToolStripMenuItem_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles 日本語ToolStripMenuItem.Click
+    Private Sub 日本語ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 日本語ToolStripMenuItem.Click
         Dim culture As String = "ja-JP"
         WriteCulture(culture)
         ProcessForm.ProcessFormWriteCulture(culture)
