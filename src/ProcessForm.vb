@@ -28,8 +28,8 @@ Public Class ProcessForm
             "\Sydazo\TrendViewer"
     Dim processinifile As String = processinipath & "\TrendViewer.ini"
     Dim CH_MaxcountLog As Integer = 0
-    Dim temphh As Integer = 0
-    Dim tempMM As Integer = 0
+    Dim inferredHour As Integer = 0
+    Dim previousMinute As Integer = 0
     Dim msgboxvisible As Boolean = True
     Dim progresbarupdate As Boolean = False  'グラフ更新で生産状況の更新処理
     Dim MinimumHeight As Integer = 50
@@ -73,24 +73,6 @@ Public Class ProcessForm
     Dim CH_FallingTimecount As Integer '立下り時間numberカウント
     Dim CHindexcount As Integer
     Dim underbercount As Integer
-    Dim year As Integer
-    Dim month As Integer
-    Dim day As Integer
-    Dim hour As Integer
-    Dim minute As Integer
-    Dim second As Integer
-    Dim startyear As Integer
-    Dim startmonth As Integer
-    Dim startday As Integer
-    Dim starthour As Integer
-    Dim startminute As Integer
-    Dim startsecond As Integer
-    Dim totalyear As Integer
-    Dim totalmonth As Integer
-    Dim totalday As Integer
-    Dim totalhour As Integer
-    Dim totalminute As Integer
-    Dim totalsecond As Integer
     Dim ProductionComphour As Double
     Dim ProductionCompminute As Double
     Dim ProductionCompsecond As Double
@@ -271,8 +253,8 @@ Public Class ProcessForm
             If FileName = "" Then
                 Exit Sub
             End If
-            temphh = 0
-            tempMM = 0
+            inferredHour = 0
+            previousMinute = 0
             msgboxvisible = True
             pfs = New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             ' These counters reset to 0 so ProcessReadSr parses from the first line and
@@ -335,7 +317,6 @@ Public Class ProcessForm
         line = String.Empty
         proLineRdStpWatch = New Stopwatch()
         proLineRdStpWatch.Start()
-        Dim ubCheck As Double = My.Settings.memoryupline1
         Do While psr.Peek() >= 0
             If ProcessLineCount = proLinerdCnt Then
                 line = psr.ReadLine()
@@ -396,7 +377,7 @@ Public Class ProcessForm
         Dim eject_Monitorcount As Integer = 1
         Dim RisingTimecount As Integer = 1
         Dim FallingTimecount As Integer = 1
-        Dim underbercount As Integer = 1
+        Dim shotLine As Integer = 1
         Dim strings As Array
         Dim strCount As Integer
         If line Like ("*DateTime*") Then
@@ -456,11 +437,11 @@ Public Class ProcessForm
                 End If
             Next
             ' A value of 0 makes the column loop below stop at once for header lines.
-            underbercount = 0
+            shotLine = 0
         Else
             strings = Split(line, ",")
             strCount = strings.Length '配列(要素数）
-            underbercount = 1
+            shotLine = 1
             ' Channels come in modules of 8. A highest count of 9–16 gives 2 modules, 17–24 gives
             ' 3 and 25–32 gives 4. The value only ever grows, and ChartUpdate plots ModuleNumber *
             ' 8 channels.
@@ -473,7 +454,7 @@ Public Class ProcessForm
             End If
         End If
         For index = 0 To strCount - 1 Step 1
-            If underbercount = 0 Then
+            If shotLine = 0 Then
                 Exit Sub
             End If
             Dim str As String = strings(index) 'string[]型の配列に分割する
@@ -504,11 +485,11 @@ Public Class ProcessForm
                         ' the log name. The hour starts at 0 and goes up by one whenever the
                         ' minutes fall back. Example: "59:58" then "00:03" gives hour 0 then hour
                         ' 1.
-                        If CInt(str.Substring(0, 2)) < tempMM Then
-                            temphh = temphh + 1
+                        If CInt(str.Substring(0, 2)) < previousMinute Then
+                            inferredHour = inferredHour + 1
                         End If
-                        ProcessDateTime.Add(CDate(processFileNameDate(FileName) & " " & temphh & ":" & str))
-                        tempMM = CInt(str.Substring(0, 2))
+                        ProcessDateTime.Add(CDate(processFileNameDate(FileName) & " " & inferredHour & ":" & str))
+                        previousMinute = CInt(str.Substring(0, 2))
                     End If
                 Case 1
                     Interval.Add(CDbl(str))
@@ -539,8 +520,8 @@ Public Class ProcessForm
     ''' 5 px crimson point. ChartCount then becomes the next index to plot.
     ''' </summary>
     Private Sub ChartUpdate() 'グラフ更新
-        Dim pkKont As Integer
-        pkKont = ChartCount
+        Dim lastRow As Integer
+        lastRow = ChartCount
         With StatisticsChartControl2
             .IntervalX = 1
             .Filename = FileName
@@ -580,7 +561,7 @@ Public Class ProcessForm
                         StatisticsChartControl2.Chart1.Series("Series" & Channel).Points(index).MarkerColor = Color.Crimson
                         ShotOKNGmemory = 1
                     End If
-                    pkKont = index
+                    lastRow = index
                 Next
             Next
             If FirstTrendCount = False Or ProcessFormVisible Then
@@ -598,11 +579,11 @@ Public Class ProcessForm
                         StatisticsChartControl1.Chart1.Series("Series" & Channel).Points(index).MarkerSize = 5 '大きさ：5
                         StatisticsChartControl1.Chart1.Series("Series" & Channel).Points(index).MarkerColor = Color.Crimson
                     End If
-                    pkKont = index
+                    lastRow = index
                 Next
                 FirstTrendCount = True
             Next
-            ChartCount = pkKont + 1
+            ChartCount = lastRow + 1
             With StatisticsChartControl2.Chart1.ChartAreas(0).AxisX.ScaleView
                 ' Scrolls the view so the newest shot sits at the right edge. Example: 250 shots
                 ' with a view size of 100 gives position 150.
@@ -885,25 +866,6 @@ Public Class ProcessForm
         ' Operating time is cycle seconds times lines read, header lines included. Example: 3 s ×
         ' 1000 lines = 3000 s.
         INTOperatingTime = CInt(INTShotCycleTime * ProcessLineCount)
-
-        year = ProcessDateTime(ProcessDateTime.Count - 1).Year
-        month = ProcessDateTime(ProcessDateTime.Count - 1).Month
-        day = ProcessDateTime(ProcessDateTime.Count - 1).Day
-        hour = ProcessDateTime(ProcessDateTime.Count - 1).Hour
-        minute = ProcessDateTime(ProcessDateTime.Count - 1).Minute
-        second = ProcessDateTime(ProcessDateTime.Count - 1).Second
-        startyear = ProcessDateTime(0).Year
-        startmonth = ProcessDateTime(0).Month
-        startday = ProcessDateTime(0).Day
-        starthour = ProcessDateTime(0).Hour
-        startminute = ProcessDateTime(0).Minute
-        startsecond = ProcessDateTime(0).Second
-        totalyear = year - startyear
-        totalmonth = month - startmonth
-        totalday = day - startday
-        totalhour = hour - starthour
-        totalminute = minute - startminute
-        totalsecond = second - startsecond
         ' The span runs from the first shot's date and time to the last one's. Example: 08:00:00
         ' to 10:30:00 on the same day gives 9000 s, and 3000 s of that is a 33% operating rate.
         TotalTime = DateDiff(DateInterval.Second, ProcessDateTime(0), ProcessDateTime(ProcessDateTime.Count - 1))
@@ -988,25 +950,6 @@ Public Class ProcessForm
             Label5.Text = shotprogress.ToString & "%"
             INTShotCycleTime = Cycletime.Text
             INTOperatingTime = CInt(INTShotCycleTime * ProcessLineCount)
-
-            year = ProcessDateTime(ProcessDateTime.Count - 1).Year
-            month = ProcessDateTime(ProcessDateTime.Count - 1).Month
-            day = ProcessDateTime(ProcessDateTime.Count - 1).Day
-            hour = ProcessDateTime(ProcessDateTime.Count - 1).Hour
-            minute = ProcessDateTime(ProcessDateTime.Count - 1).Minute
-            second = ProcessDateTime(ProcessDateTime.Count - 1).Second
-            startyear = ProcessDateTime(0).Year
-            startmonth = ProcessDateTime(0).Month
-            startday = ProcessDateTime(0).Day
-            starthour = ProcessDateTime(0).Hour
-            startminute = ProcessDateTime(0).Minute
-            startsecond = ProcessDateTime(0).Second
-            totalyear = year - startyear
-            totalmonth = month - startmonth
-            totalday = day - startday
-            totalhour = hour - starthour
-            totalminute = minute - startminute
-            totalsecond = second - startsecond
             TotalTime = DateDiff(DateInterval.Second, ProcessDateTime(0), ProcessDateTime(ProcessDateTime.Count - 1))
 
             Operatingrate = CInt(Math.Round(INTOperatingTime / TotalTime * 100, 1))
@@ -1074,7 +1017,7 @@ Public Class ProcessForm
             ' The controls are looked up by name, so renaming StatisticsChartControl1 or 2 breaks
             ' this lookup and the ones in the cursor code.
             Dim SCC As StatisticsChartControl = DirectCast(ProcessFlowLayoutPanel1.Controls(
-                    "StatisticsChartControl" & CStr(i)), StatisticsChartControl)
+                    "StatisticsChartControl" & i), StatisticsChartControl)
             ProcessFlowLayoutPanel1.SetFlowBreak(SCC, True)
             If SCC.Visible Then
                 ProcessColumn += 1
@@ -1088,7 +1031,7 @@ Public Class ProcessForm
             ProcessColumn += 1
         End If
         For i = 1 To 2 Step 1
-            If CDbl(Height) / CDbl(ProcessColumn) < MinimumHeight Then
+            If Height / ProcessColumn < MinimumHeight Then
                 ProcessColumn -= 1
             Else
                 Exit For
@@ -1096,7 +1039,7 @@ Public Class ProcessForm
         Next
         For i = 1 To 2 Step 1
             Dim SCC As StatisticsChartControl = DirectCast(ProcessFlowLayoutPanel1.Controls(
-                    "StatisticsChartControl" & CStr(i)), StatisticsChartControl)
+                    "StatisticsChartControl" & i), StatisticsChartControl)
             With SCC
                 .Width = Width
                 .Height = CInt(ProcessFlowLayoutPanel1.Height / 2.0 - 10)
@@ -1112,7 +1055,7 @@ Public Class ProcessForm
             ProcessLastSelection = ProcessSCC
             For i = 1 To 2 Step 1
                 Dim SCC As StatisticsChartControl = DirectCast(ProcessFlowLayoutPanel1.Controls(
-                        "StatisticsChartControl" & CStr(i)), StatisticsChartControl)
+                        "StatisticsChartControl" & i), StatisticsChartControl)
                 If Not SCC Is ProcessSCC Then
                     With SCC.Chart1.ChartAreas(0)
                         .CursorX.Position = ProcessSCC.Chart1.ChartAreas(0).CursorX.Position
@@ -1130,17 +1073,17 @@ Public Class ProcessForm
         With sender
             '転記しカーソルの値をセットする
             ToolStripStatusLabel1.Text = .Chart1.Titles(0).Text
-            Dim d() As Double = .Value
-            Dim txt As String = ""
+            Dim values() As Double = .Value
+            Dim statusText As String = ""
             For i As Integer = 1 To 32 Step 1
-                txt += d(i).ToString
-                ' No separator is added after element d.Length − 1, so the loop needs d to hold at
-                ' least 33 values.
-                If i <> d.Length - 1 Then
-                    txt += "/"
+                statusText += values(i).ToString
+                ' No separator is added after element values.Length − 1, so the loop needs values to
+                ' hold at least 33 values.
+                If i <> values.Length - 1 Then
+                    statusText += "/"
                 End If
             Next
-            ToolStripStatusLabel2.Text = txt
+            ToolStripStatusLabel2.Text = statusText
             ToolStripStatusLabel3.Text = ProcessDateTime(.CursorPositon - 1)
             ToolStripStatusLabel4.Text = ShotNo(.CursorPositon - 1)
         End With
@@ -1160,9 +1103,9 @@ Public Class ProcessForm
     ''' </summary>
     Public Function processFileNameDate(Logfilename As String) As String
         Dim baseName As String = Path.GetFileNameWithoutExtension(Logfilename)
-        Dim temps As Array = baseName.Split("_")
-        Dim datestrs As String = temps(temps.Length - 1)
-        Return "20" & Mid(datestrs, 1, 2) & "/" & Mid(datestrs, 3, 2) & "/" & Mid(datestrs, 5, 2)
+        Dim nameParts As Array = baseName.Split("_")
+        Dim datePart As String = nameParts(nameParts.Length - 1)
+        Return "20" & Mid(datePart, 1, 2) & "/" & Mid(datePart, 3, 2) & "/" & Mid(datePart, 5, 2)
     End Function
 
     Private Sub 通常画面切替ToolStripMenuItem_Click(sender As Object, e As EventArgs) _
@@ -1270,7 +1213,7 @@ Public Class ProcessForm
                 For index As Integer = 1 To 2 Step 1
                     Dim SCC As StatisticsChartControl =
                             DirectCast(ProcessFlowLayoutPanel1.Controls(
-                                "StatisticsChartControl" & CStr(index)), StatisticsChartControl)
+                                "StatisticsChartControl" & index), StatisticsChartControl)
                     If SCC.CursorPositon = 0 Then
                         SCC.CursorPositon = 1
                     End If
@@ -1295,7 +1238,7 @@ Public Class ProcessForm
                 For index As Integer = 1 To 2 Step 1
                     Dim SCC As StatisticsChartControl =
                             DirectCast(ProcessFlowLayoutPanel1.Controls(
-                                "StatisticsChartControl" & CStr(index)), StatisticsChartControl)
+                                "StatisticsChartControl" & index), StatisticsChartControl)
                     SCC.CursorPositon = ProcessLastSelection.CursorPositon
                 Next
             End If
