@@ -90,7 +90,7 @@ Public Class ProcessChartControl
         ' An interval of 1 snaps the cursor to whole shots, which the CInt conversions of Position
         ' depend on.
         FCursor.Interval = 1
-        Dim myChartArea As New ChartArea
+        Dim myChartArea As ChartArea
         ' Make the cursor visible on the chart.
         myChartArea = Chart1.ChartAreas("ChartArea1")
         myChartArea.CursorX = FCursor
@@ -104,7 +104,6 @@ Public Class ProcessChartControl
     End Sub
 
     Private Sub ProcessChartControl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Dim csr As Control = CType(sender, Control)
         ' Below 400 px the statistics grid is hidden and the chart takes the full width.
         If sender.width < 400 Then
             Chart1.Width = sender.width
@@ -333,19 +332,15 @@ Public Class ProcessChartControl
                 FCursor.Position = LogShotNo.Count
                 ChartCursorPositon = CInt(FCursor.Position)
             End If
-            Dim cha As ChartArea = Chart1.ChartAreas(0) 'カーソルがないため
-            Dim ChartScaleView As System.Windows.Forms.DataVisualization.Charting.AxisScaleView
+            Dim area As ChartArea = Chart1.ChartAreas(0) 'カーソルがないため
             ' Scrolls the view one IntervalX step when the cursor leaves it. IntervalX defaults to
             ' 0, which leaves the view where it is.
-            If ChartCursorPositon > cha.AxisX.ScaleView.Position + cha.AxisX.ScaleView.Size Then
-                ChartScaleView = cha.AxisX.ScaleView
-                ChartScaleView.Position += IntervalX
+            If ChartCursorPositon > area.AxisX.ScaleView.Position + area.AxisX.ScaleView.Size Then
+                area.AxisX.ScaleView.Position += IntervalX
             End If
-            If ChartCursorPositon < cha.AxisX.ScaleView.Position Then
-                ChartScaleView = cha.AxisX.ScaleView
-                ChartScaleView.Position -= IntervalX
+            If ChartCursorPositon < area.AxisX.ScaleView.Position Then
+                area.AxisX.ScaleView.Position -= IntervalX
             End If
-            cha = Nothing
             'マーカーライン設定の反映
             MarkerUpdate()
             RaiseEvent CursorPositionChanged(Me, e)
@@ -362,11 +357,7 @@ Public Class ProcessChartControl
                 If Chart1.Series("Series" & i).Points.Count = 0 Then
                     Exit Do
                 End If
-                If ChartValue(i) = 0 And Not ChartValue(i) = 0 Then
-                    ChartValue(i) = 0
-                Else
-                    ChartValue(i) = Chart1.Series("Series" & i).Points(CursorPositon - 1).YValues(0)
-                End If
+                ChartValue(i) = Chart1.Series("Series" & i).Points(CursorPositon - 1).YValues(0)
                 i = i + 1
             Loop
             ' Returns the same array on every call, so the caller sees later updates.
@@ -440,9 +431,9 @@ Public Class ProcessChartControl
     ''' </summary>
     Public Function WaveFileName(ByVal LogPath As String, ByVal id As Integer, ByVal AddSeconds As Integer) As String
 
-        Dim T As String
-        Dim S As String
-        Dim P As String
+        Dim timeText As String
+        Dim shotnoText As String
+        Dim wavePath As String
 
         Dim baseName As String = Path.GetFileNameWithoutExtension(LogPath)
         Dim strs As Array = baseName.Split("_")
@@ -455,15 +446,15 @@ Public Class ProcessChartControl
 
         Dim Shotno As Integer = LogShotNo(id - 1)
         Dim dt As DateTime = LogDateTime(id - 1)
-        S = String.Format("{0:000000}", Shotno)
-        T = String.Format("{0:HHmmss}", dt)
+        shotnoText = String.Format("{0:000000}", Shotno)
+        timeText = String.Format("{0:HHmmss}", dt)
 
         ' For example, log C:\d\A_B.csv with shot 123 at 14:05:09 gives
         ' C:\d\A_B_140509_000123.csv.
-        Dim WaveLogFilename As String = baseName & "_" & T & "_" & S & ".csv"
+        Dim WaveLogFilename As String = baseName & "_" & timeText & "_" & shotnoText & ".csv"
         ' Replace is case-sensitive, so a log ending in ".CSV" comes back unchanged.
-        P = LogPath.Replace(baseName & ".csv", WaveLogFilename)
-        LogPath = P
+        wavePath = LogPath.Replace(baseName & ".csv", WaveLogFilename)
+        LogPath = wavePath
 
         Return Path.GetDirectoryName(LogPath) & "\" & Path.GetFileName(LogPath)
     End Function
@@ -495,11 +486,6 @@ Public Class ProcessChartControl
     End Function
 
     Private Sub Chart1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.Resize
-        Dim ChartAreaPosition As ElementPosition
-
-        ChartAreaPosition = Chart1.ChartAreas(0).Position
-
-        ChartAreaPosition = Nothing
     End Sub
 
 #Region "InputKeyboard"
@@ -517,22 +503,22 @@ Public Class ProcessChartControl
     Private Sub DataGridViewStatistics_RowHeaderMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DataGridViewStatistics.RowHeaderMouseClick
         CurrentSeries = Chart1.Series("Series" & (e.RowIndex + 1).ToString)
         '閾値/幅更新
-        Tolerance = DataGridViewStatistics.Rows(e.RowIndex).Cells(5).Value
-        Standard = DataGridViewStatistics.Rows(e.RowIndex).Cells(2).Value
+        Tolerance = DataGridViewStatistics.Rows(e.RowIndex).Cells("Sigma").Value
+        Standard = DataGridViewStatistics.Rows(e.RowIndex).Cells("Avg").Value
         MarkerUpdate()
 
     End Sub
 
-    Public Sub NextValue(ByVal Value As Double, ByVal Value2 As Double)
+    Public Sub NextValue(ByVal standardValue As Double, ByVal toleranceValue As Double)
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             Dim YValue As Double
             ' Starts one shot after the cursor: point index Position is shot Position + 1. Nothing
-            ' moves if no value lies outside Value ± Value2.
+            ' moves if no value lies outside standardValue ± toleranceValue.
             For i As Integer = CInt(FCursor.Position) To LogShotNo.Count - 1
 
                 YValue = CurrentSeries.points(i).yvalues(0)
                 '値の前後判定
-                If Math.Abs(YValue - Value) > Value2 Then
+                If Math.Abs(YValue - standardValue) > toleranceValue Then
                     CursorPositon = i + 1
                     RaiseEvent CursorPositionChanged(Me, Nothing)
                     Exit For
@@ -544,7 +530,7 @@ Public Class ProcessChartControl
 
     End Sub
 
-    Public Sub PreviousValue(ByVal Value As Double, ByVal Value2 As Double)
+    Public Sub PreviousValue(ByVal standardValue As Double, ByVal toleranceValue As Double)
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             Dim YValue As Double
             ' Starts one shot before the cursor (point index Position - 2) and scans back to the
@@ -553,7 +539,7 @@ Public Class ProcessChartControl
 
                 YValue = CurrentSeries.points(i).yvalues(0)
                 '値の前後判定
-                If Math.Abs(YValue - Value) > Value2 Then
+                If Math.Abs(YValue - standardValue) > toleranceValue Then
                     CursorPositon = i + 1
                     RaiseEvent CursorPositionChanged(Me, Nothing)
                     Exit For

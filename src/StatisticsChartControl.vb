@@ -64,7 +64,7 @@ Public Class StatisticsChartControl
         ' An interval of 1 snaps the X cursor to whole shot numbers, which the cursor code uses as
         ' 1-based point indexes.
         FCursor.Interval = 1 '選択時の間隔設定
-        Dim area As New ChartArea()
+        Dim area As ChartArea
         'この部分でトレンドチャートコントロールのChartArea1というChartAreaを取得している
         area = Chart1.ChartAreas("ChartArea1")
         area.CursorX = FCursor
@@ -75,7 +75,6 @@ Public Class StatisticsChartControl
 
     End Sub
     Private Sub StatisticsChartControl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Dim linkedPage As Control = CType(sender, Control)
         ' Below 400 px the chart takes the full width and the statistics grid is hidden.
         If sender.width < 400 Then
             Chart1.Width = sender.width
@@ -86,26 +85,26 @@ Public Class StatisticsChartControl
         End If
     End Sub
     Public Sub TableUpdateDBL(ByRef ArrayList() As ArrayList)
-        Dim i As Double
+        Dim StDev As Double
         DataGridViewStatistics.Rows.Clear()
         chartpaintshotcount = 0
         ' One row per channel, eight per module. Row j - 1 shows ArrayList(j) and Series j;
         ' ArrayList(0) is not read.
         For j As Integer = 1 To (Statistics.ModuleNumber * 8)
-            Dim dataArrayList() As Double = ArrayList(j).ToArray(GetType(Double))
-            If dataArrayList.Length <> 0 Then
-                Dim Avg As Double = dataArrayList.Average()
+            Dim values() As Double = ArrayList(j).ToArray(GetType(Double))
+            If values.Length <> 0 Then
+                Dim Avg As Double = values.Average()
                 ' Population standard deviation, dividing by Count rather than Count - 1. Example:
                 ' values 1 and 3 give average 2, squared deviations 1 + 1 = 2, 2 / 2 = 1, so sigma
                 ' is 1.
-                i = Math.Sqrt(dataArrayList.Select(Function(v) (v - Avg) ^ 2).Sum / dataArrayList.Count)
-                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, dataArrayList.Max, dataArrayList.Min, i)
-            ElseIf dataArrayList.Length = 0 Then
+                StDev = Math.Sqrt(values.Select(Function(v) (v - Avg) ^ 2).Sum / values.Count)
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, values.Max, values.Min, StDev)
+            ElseIf values.Length = 0 Then
                 Dim Avg As Double = 0
-                i = 0
+                StDev = 0
                 ' Only four cells are filled here, so the last columns of a channel with no data
                 ' stay empty.
-                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, i)
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, StDev)
             End If
             ' Automatic series colours are only assigned when the chart paints, so the palette is
             ' applied first or Series.Color would still be empty.
@@ -115,19 +114,19 @@ Public Class StatisticsChartControl
         Next
     End Sub
     Public Sub TableUpdateINT(ByRef ArrayList() As ArrayList)
-        Dim i As Double
+        Dim StDev As Double
         chartpaintshotcount = 0
         DataGridViewStatistics.Rows.Clear()
         For j As Integer = 1 To (Statistics.ModuleNumber * 8)
-            Dim dataArrayList() As Integer = ArrayList(j).ToArray(GetType(Integer))
-            If dataArrayList.Length <> 0 Then
-                Dim Avg As Double = dataArrayList.Average()
-                i = Math.Sqrt(dataArrayList.Select(Function(v) (v - Avg) ^ 2).Sum / dataArrayList.Count)
-                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, dataArrayList.Max, dataArrayList.Min, i)
-            ElseIf dataArrayList.Length = 0 Then
+            Dim values() As Integer = ArrayList(j).ToArray(GetType(Integer))
+            If values.Length <> 0 Then
+                Dim Avg As Double = values.Average()
+                StDev = Math.Sqrt(values.Select(Function(v) (v - Avg) ^ 2).Sum / values.Count)
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, values.Max, values.Min, StDev)
+            ElseIf values.Length = 0 Then
                 Dim Avg As Double = 0
-                i = 0
-                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, i)
+                StDev = 0
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, StDev)
             End If
             Chart1.ApplyPaletteColors()
             DataGridViewStatistics(1, j - 1).Style.BackColor = Chart1.Series("Series" & j).Color
@@ -137,11 +136,11 @@ Public Class StatisticsChartControl
     Public Sub TableUpdate1(ByRef ArrayList1 As ArrayList)
         Dim StDev As Double
         DataGridViewStatistics.Rows.Clear()
-        Dim dataArrayList() As Double = ArrayList1.ToArray(GetType(Double))
+        Dim values() As Double = ArrayList1.ToArray(GetType(Double))
         ' Average throws on an empty sequence, so ArrayList1 must hold at least one value.
-        Dim Avg As Double = dataArrayList.Average()
-        StDev = Math.Sqrt(dataArrayList.Select(Function(v) (v - Avg) ^ 2).Sum / dataArrayList.Count)
-        DataGridViewStatistics.Rows.Add(True, 1, Avg, dataArrayList.Max, dataArrayList.Min, StDev)
+        Dim Avg As Double = values.Average()
+        StDev = Math.Sqrt(values.Select(Function(v) (v - Avg) ^ 2).Sum / values.Count)
+        DataGridViewStatistics.Rows.Add(True, 1, Avg, values.Max, values.Min, StDev)
     End Sub
 
 
@@ -149,14 +148,14 @@ Public Class StatisticsChartControl
         Dim StDev As Double
         DataGridViewStatistics.Rows.Clear()
         For j As Integer = 1 To (Statistics.ModuleNumber * 8)
-            Dim dataArrayList() As Double = ArrayList(j).ToArray(GetType(Double))
-            If dataArrayList.Length <> 0 Then
-                Dim Avg As Double = dataArrayList.Average()
-                StDev = Math.Sqrt(dataArrayList.Select(Function(v) (v - Avg) ^ 2).Sum / dataArrayList.Count)
+            Dim values() As Double = ArrayList(j).ToArray(GetType(Double))
+            If values.Length <> 0 Then
+                Dim Avg As Double = values.Average()
+                StDev = Math.Sqrt(values.Select(Function(v) (v - Avg) ^ 2).Sum / values.Count)
                 ' Sum times Interval is a rectangle-rule integral. Example: values 1, 2, 3 with
                 ' Interval 0.5 give 3.
-                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, dataArrayList.Max, dataArrayList.Min, StDev, dataArrayList.Max, dataArrayList.Sum * Interval)
-            ElseIf dataArrayList.Length = 0 Then
+                DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, values.Max, values.Min, StDev, values.Max, values.Sum * Interval)
+            ElseIf values.Length = 0 Then
                 Dim Avg As Double = 0
                 StDev = 0
                 DataGridViewStatistics.Rows.Add(CHonoff(j), j, Avg, StDev)
@@ -260,7 +259,6 @@ Public Class StatisticsChartControl
             If ChartCursorPositon < ChartArea.AxisX.ScaleView.Position Then
                 ChartArea.AxisX.ScaleView.Position -= IntervalX
             End If
-            ChartArea = Nothing
 
             MarkerUpdate()
 
@@ -278,12 +276,8 @@ Public Class StatisticsChartControl
                 If Chart1.Series("Series" & i).Points.Count = 0 Then
                     Exit Do
                 End If
-                If ChartValue(i) = 0 And Not ChartValue(i) = 0 Then
-                    ChartValue(i) = 0
-                Else
-                    ' CursorPositon is 1-based and Points is 0-based.
-                    ChartValue(i) = Chart1.Series("Series" & i).Points(CursorPositon - 1).YValues(0)
-                End If
+                ' CursorPositon is 1-based and Points is 0-based.
+                ChartValue(i) = Chart1.Series("Series" & i).Points(CursorPositon - 1).YValues(0)
                 i += 1
             Loop Until i = 33
 
@@ -332,9 +326,9 @@ Public Class StatisticsChartControl
             End If
             Wform.Show()
             Dim AddSeconds As Integer = -2
-            Dim ff As String = WaveFileName(LogFilename, CInt(FCursor.Position), AddSeconds)
-            If System.IO.File.Exists(ff) Then
-                Wform.ReadWaveForm(ff)
+            Dim wavePath As String = WaveFileName(LogFilename, CInt(FCursor.Position), AddSeconds)
+            If System.IO.File.Exists(wavePath) Then
+                Wform.ReadWaveForm(wavePath)
             Else
                 MsgBox(My.Resources.String10)
                 Exit Sub
@@ -348,64 +342,62 @@ Public Class StatisticsChartControl
     ''' whose extension is not exactly ".csv" keeps its name.
     ''' </summary>
     Public Function WaveFileName(ByVal Logfilename As String, ByVal id As Integer, ByVal AddSeconds As Integer) As String
-        Dim folder_name As String 'フォルダー名
+        Dim timeText As String
         Dim time As DateTime
         Dim shotno As Integer
         Dim shotnoText As String
-        Dim i As String
-        Dim j As String
-        Dim k As Integer
-        Dim Filename3 As String
-        Dim Filename2 As String
+        Dim middlePart As String
+        Dim lastPart As String
+        Dim pos As Integer
+        Dim WaveLogFilename As String
+        Dim wavePath As String
         Dim parts As Array
         Dim basename As String = Path.GetFileNameWithoutExtension(Logfilename)
         parts = basename.Split("_"c)
-        i = parts(1)
-        For k = 2 To parts.Length - 2
-            i = i & "_" & parts(k)
+        middlePart = parts(1)
+        For pos = 2 To parts.Length - 2
+            middlePart = middlePart & "_" & parts(pos)
         Next
 
-        j = parts(parts.Length - 1)
+        lastPart = parts(parts.Length - 1)
         ' id is the 1-based cursor position, hence the -1 into the 0-based lists.
         shotno = CInt(LogShotNo(id - 1))
         time = CDate(LogDateTime(id - 1))
         shotnoText = String.Format("{0:000000}", shotno)
-        folder_name = String.Format("{0:HHmmss}", time)
+        timeText = String.Format("{0:HHmmss}", time)
 
-        Filename3 = basename & "_" & folder_name & "_" & shotnoText & ".csv"
-        Filename2 = Logfilename.Replace(basename & ".csv", Filename3)
-        Logfilename = Filename2
+        WaveLogFilename = basename & "_" & timeText & "_" & shotnoText & ".csv"
+        wavePath = Logfilename.Replace(basename & ".csv", WaveLogFilename)
+        Logfilename = wavePath
         Return Path.GetDirectoryName(Logfilename) & "\" & Path.GetFileName(Logfilename)
     End Function
     Public Function WaveFileName2(ByVal Logfilename As String, ByVal id As Integer) As String
         Dim time As DateTime
         Dim shotno As Integer
-        Dim i As String
-        Dim j As String
-        Dim k As Integer
-        Dim f() As String
+        Dim middlePart As String
+        Dim lastPart As String
+        Dim pos As Integer
+        Dim files() As String
         Dim basename As String = Path.GetFileNameWithoutExtension(Logfilename)
         Dim parts As Array
         parts = basename.Split("_"c)
-        i = parts(1)
-        For k = 2 To parts.Length - 2
-            i = i & "_" & parts(k)
+        middlePart = parts(1)
+        For pos = 2 To parts.Length - 2
+            middlePart = middlePart & "_" & parts(pos)
         Next
 
-        j = parts(parts.Length - 1)
+        lastPart = parts(parts.Length - 1)
         shotno = CInt(LogShotNo(id - 1))
         time = CDate(LogDateTime(id - 1))
         ' Returns whichever file the directory listing gives first, without reference to the shot.
-        f = Directory.GetFiles(Path.GetDirectoryName(Logfilename))
-        If f.Count > 0 Then
-            Return f(0)
+        files = Directory.GetFiles(Path.GetDirectoryName(Logfilename))
+        If files.Count > 0 Then
+            Return files(0)
         Else
             Return My.Resources.String11
         End If
     End Function
     Private Sub Chart1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.Resize
-        Dim [page] As ElementPosition = Chart1.ChartAreas(0).Position
-        [page] = Nothing
     End Sub
     Private Sub 座標軸設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 座標軸設定ToolStripMenuItem.Click
         Dim dialog As New StatisticsChartControlDialog
@@ -419,8 +411,8 @@ Public Class StatisticsChartControl
     Private Sub DataGridViewStatistics_RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewStatistics.RowHeaderMouseClick
         CurrentSeries = Chart1.Series("Series" & (e.RowIndex + 1).ToString)
         ' Tolerance comes from the Sigma cell and Standard from the Avg cell of the clicked row.
-        Tolerance = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells(5).Value)
-        Standard = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells(2).Value)
+        Tolerance = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells("Sigma").Value)
+        Standard = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells("Avg").Value)
         MarkerUpdate()
     End Sub
 
@@ -438,15 +430,15 @@ Public Class StatisticsChartControl
         End If
     End Sub
 
-    Public Sub NextValue(ByVal Value As Double, ByVal Value2 As Double)
+    Public Sub NextValue(ByVal standardValue As Double, ByVal toleranceValue As Double)
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             Dim YValue As Double
             ' FCursor.Position is 1-based, so as a 0-based index it points to the shot after the
-            ' cursor. If no value differs from Value by more than Value2, the cursor does not
-            ' move. Example: Value 10 and Value2 0.5 stop at 10.6.
+            ' cursor. If no value differs from standardValue by more than toleranceValue, the cursor
+            ' does not move. Example: standardValue 10 and toleranceValue 0.5 stop at 10.6.
             For i = CInt(FCursor.Position) To LogShotNo.Count - 1
                 YValue = CurrentSeries.points(i).yvalues(0)
-                If (Math.Abs(YValue - Value) > Value2) Then
+                If (Math.Abs(YValue - standardValue) > toleranceValue) Then
                     CursorPositon = i + 1
                     RaiseEvent CursorPositionChanged(Me, Nothing)
                     Exit For
@@ -455,13 +447,13 @@ Public Class StatisticsChartControl
             Next
         End If
     End Sub
-    Public Sub PreviousValue(ByVal Value As Double, ByVal Value2 As Double)
+    Public Sub PreviousValue(ByVal standardValue As Double, ByVal toleranceValue As Double)
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             ' Position - 2 is the 0-based index of the shot before the cursor.
             For i = CInt(FCursor.Position - 2) To 0 Step -1
                 Dim YValue As Double
                 YValue = CurrentSeries.points(i).yvalues(0)
-                If (Math.Abs(YValue - Value) > Value2) Then
+                If (Math.Abs(YValue - standardValue) > toleranceValue) Then
                     CursorPositon = i + 1
                     RaiseEvent CursorPositionChanged(Me, Nothing)
                     Exit For
