@@ -12,7 +12,7 @@ Public Class WaveForm
         e.Cancel = True
         Me.Hide()
     End Sub
-    Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub WaveForm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Console.Write(e.KeyValue)
         Select Case e.KeyValue
             Case Keys.Left
@@ -56,7 +56,7 @@ Public Class WaveForm
         FCursor.LineColor = Color.Red
         FCursor.IsUserEnabled = True
         FCursor.IsUserSelectionEnabled = True
-        Dim ChartArea1 As New System.Windows.Forms.DataVisualization.Charting.ChartArea
+        Dim ChartArea1 As System.Windows.Forms.DataVisualization.Charting.ChartArea
         ChartArea1 = StatisticsChartControl1.Chart1.ChartAreas("ChartArea1")
         ChartArea1.CursorX = FCursor
         ' Mouse interaction is turned off after FCursor is assigned, so clicking on the chart does
@@ -134,18 +134,16 @@ Public Class WaveForm
         fs1.Close()
         Dim rowdata As Array = Split(datastr, vbCrLf)
         Dim MaxRow As Integer
-        Dim RowTimerArray As Array
-        Dim graphday As ArrayList()
-        Dim Maxdata As Double
-        Dim channelst As Integer
+        Dim channelHeader As Array
+        Dim graphData As ArrayList()
+        Dim cellValue As Double
         Dim intervalx As Double
         ' This creates 33 lists so that channel numbers 1 to 32 index them directly. Index 0 stays
         ' empty.
-        ReDim graphday(32)
+        ReDim graphData(32)
         ShotNo = New ArrayList()
-        channelst = 1
         For i = 0 To 32
-            graphday(i) = New ArrayList()
+            graphData(i) = New ArrayList()
         Next
         ' Row 1 holds the header value either as the second comma field or in the third colon
         ' field before "m". For example "a:b:10ms" gives 10.
@@ -168,24 +166,19 @@ Public Class WaveForm
         ' MaxRow is reused as the first data row index. Rows 0 to 3 are header lines.
         MaxRow = 4
         Statistics.ModuleNumber = 1
-        RowTimerArray = Split(rowdata(2), ",")
+        channelHeader = Split(rowdata(2), ",")
 
         ' Fields minus two gives the channel count. 9 to 16 channels give 2, 17 to 24 give 3, 25
         ' to 32 give 4, and anything else stays 1. The ModuleNumber checks always pass because it
         ' was just set to 1.
-        If RowTimerArray.Length - 2 <= 16 And (RowTimerArray.Length - 2 > 8) And Statistics.ModuleNumber <= 1 Then
+        If channelHeader.Length - 2 <= 16 And (channelHeader.Length - 2 > 8) And Statistics.ModuleNumber <= 1 Then
             Statistics.ModuleNumber = 2
-        ElseIf RowTimerArray.Length - 2 <= 24 And (RowTimerArray.Length - 2 > 16) And Statistics.ModuleNumber <= 2 Then
+        ElseIf channelHeader.Length - 2 <= 24 And (channelHeader.Length - 2 > 16) And Statistics.ModuleNumber <= 2 Then
             Statistics.ModuleNumber = 3
-        ElseIf RowTimerArray.Length - 2 <= 32 And (RowTimerArray.Length - 2 > 24) And Statistics.ModuleNumber <= 3 Then
+        ElseIf channelHeader.Length - 2 <= 32 And (channelHeader.Length - 2 > 24) And Statistics.ModuleNumber <= 3 Then
             Statistics.ModuleNumber = 4
         End If
-        Dim Channel As Integer = graphday.Length
-        Do While Channel < 0
-            StatisticsChartControl1.Chart1.Series("Series" & Channel).Points.Clear()
-            StatisticsChartControl2.Chart1.Series("Series" & Channel).Points.Clear()
-            Channel -= 1
-        Loop
+        Dim Channel As Integer
         ' All 32 series are cleared so that channels missing from the new file do not keep points
         ' from the previous one.
         For Channel = 1 To 32
@@ -204,19 +197,19 @@ Public Class WaveForm
                 If chdata(col) = " " Or chdata(col) = "" Then
                     chdata(col) = "0"
                 End If
-                Maxdata = chdata(col)
-                StatisticsChartControl1.Chart1.Series("Series" & col).Points.AddXY(CDbl(chdata(0)), Maxdata)
-                graphday(col).Add(Maxdata)
+                cellValue = chdata(col)
+                StatisticsChartControl1.Chart1.Series("Series" & col).Points.AddXY(CDbl(chdata(0)), cellValue)
+                graphData(col).Add(cellValue)
             Next
             ' The first data row (index 4) gets shot number 1. An empty last line is no shot.
-            If rowdata(row) <> "" Then ShotNo.Add(CInt(row - 3))
+            If rowdata(row) <> "" Then ShotNo.Add(row - 3)
         Next
         With StatisticsChartControl1.Chart1.ChartAreas(0)
             .AxisX.ScaleView.Position = 0
             .AxisX.Minimum = 0
             .AxisX.IsMarginVisible = True
         End With
-        StatisticsChartControl1.TableUpdateInteg(graphday, intervalx)
+        StatisticsChartControl1.TableUpdateInteg(graphData, intervalx)
         StatisticsChartControl1.Filename = filename
         StatisticsChartControl1.SetShotNo(ShotNo)
         Me.Text = IO.Path.GetFileNameWithoutExtension(filename)
@@ -258,7 +251,7 @@ Public Class WaveForm
         End With
     End Sub
 
-    Private Sub StatisticsChartControl1_AxisViewChanged(sender As Object, e As System.EventArgs) Handles StatisticsChartControl1.CursorPositionChanged
+    Private Sub StatisticsChartControl1_CursorPositionChanged(sender As Object, e As System.EventArgs) Handles StatisticsChartControl1.CursorPositionChanged
         Console.WriteLine(StatisticsChartControl1.CursorPositon)
     End Sub
 
