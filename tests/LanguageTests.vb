@@ -2,7 +2,7 @@ Imports System.Threading
 Imports TrendViewer
 Imports R = TrendViewer.My.Resources.Resources
 
-''' <summary>T12 and P7: the Language menus write the ini file; the next start shows that language.</summary>
+''' <summary>The Language menus write the ini file; the next start shows that language.</summary>
 Public Class LanguageTests
 
     Private Shared ReadOnly Ini As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Sydazo", "TrendViewer", "TrendViewer.ini")

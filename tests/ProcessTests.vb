@@ -26,7 +26,7 @@ Public Class ProcessTests
     End Function
 
     ''' <summary>
-    ''' P1 and P2: the log's integral and peak charts, and from Settings/Line1.xml (2.5 s, 10 shots)
+    ''' The log's integral and peak charts, and from Settings/Line1.xml (2.5 s, 10 shots)
     ''' the progress (3 OK of 10), operating rate (2 s x 5 lines over 90 s), defect rate (1 NG of 4)
     ''' and completion time (2 s x 7 left / 0.75 = 19 s: 0 h 1 min); the same shots across a month
     ''' end give the same operating rate.
@@ -58,7 +58,7 @@ Public Class ProcessTests
                End Sub)
     End Sub
 
-    ''' <summary>P1 error paths: a log without shots is refused, and one without its settings file loads without progress.</summary>
+    ''' <summary>Error paths: a log without shots is refused, and one without its settings file loads without progress.</summary>
     <Fact>
     Public Sub LoadWithoutShotsOrSettingsFileShowsNoProgress()
         Ui.Run(Sub()
@@ -80,7 +80,7 @@ Public Class ProcessTests
     End Sub
 
     ''' <summary>
-    ''' P3: 更新 takes a settings file by hand: 5 s and 4 shots give 75 % progress, 28 % operating
+    ''' 更新 takes a settings file by hand: 5 s and 4 shots give 75 % progress, 28 % operating
     ''' rate, and with 3 of 4 made the completion label; a schedule already met shows it done; in
     ''' 計測 the log is followed on.
     ''' </summary>
@@ -106,7 +106,7 @@ Public Class ProcessTests
                End Sub)
     End Sub
 
-    ''' <summary>P4: 計測 appends new shots; coral while the last is NG, light grey again when OK; 統計 stops.</summary>
+    ''' <summary>計測 appends new shots; coral while the last is NG, light grey again when OK; 統計 stops.</summary>
     <Fact>
     Public Sub MeasurementFollowsTheLogAndColoursNgShots()
         Ui.Run(Sub()
@@ -128,7 +128,7 @@ Public Class ProcessTests
                End Sub)
     End Sub
 
-    ''' <summary>P5: a click on one chart moves the other's cursor and fills the status bar; keys as in T3.</summary>
+    ''' <summary>A click on one chart moves the other's cursor and fills the status bar; the arrow keys as on Statistics.</summary>
     <Fact>
     Public Sub CursorOnOneChartMovesTheOther()
         Ui.Run(Sub()
@@ -143,7 +143,7 @@ Public Class ProcessTests
                End Sub)
     End Sub
 
-    ''' <summary>T13 and P6: プロセス replaces Statistics by the Process window, 通常画面切替 the reverse.</summary>
+    ''' <summary>プロセス replaces Statistics by the Process window, 通常画面切替 the reverse.</summary>
     <Fact>
     Public Sub WindowsSwitchBothWays()
         Ui.Run(Sub()

@@ -30,7 +30,7 @@ Public Class StatisticsTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New KeyEventArgs(key)})
     End Sub
 
-    ''' <summary>T1: every kind lands in its chart, NG shots are marked, tables and limit lines drawn.</summary>
+    ''' <summary>Every kind lands in its chart, NG shots are marked, tables and limit lines drawn.</summary>
     <Fact>
     Public Sub TrendDealsEachKindToItsChartWithTableAndLimitLines()
         Ui.Run(Sub()
@@ -69,7 +69,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T1 error paths: a log of one shot is refused; mm:ss times take the hour and the file's date.</summary>
+    ''' <summary>Error paths: a log of one shot is refused; mm:ss times take the hour and the file's date.</summary>
     <Fact>
     Public Sub TrendRefusesOneShotAndInfersHoursFromMinutes()
         Ui.Run(Sub()
@@ -102,7 +102,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T2: 計測 follows the growing log; 統計 stops following it.</summary>
+    ''' <summary>計測 follows the growing log; 統計 stops following it.</summary>
     <Fact>
     Public Sub LiveModeAppendsNewShotsUntilStatisticsMode()
         Ui.Run(Sub()
@@ -121,7 +121,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T3: a click, the buttons and the arrow keys move the cursor of all twelve charts.</summary>
+    ''' <summary>A click, the buttons and the arrow keys move the cursor of all twelve charts.</summary>
     <Fact>
     Public Sub CursorMovesOnAllChartsByClickButtonsAndKeys()
         Ui.Run(Sub()
@@ -155,7 +155,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T4: a drag on one chart zooms it, and the other eleven take the same view.</summary>
+    ''' <summary>A drag on one chart zooms it, and the other eleven take the same view.</summary>
     <Fact>
     Public Sub DragZoomsOneChartAndTheOthersFollow()
         Ui.Run(Sub()
@@ -169,7 +169,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T5: a click on a channel's check box hides its line; another shows it again.</summary>
+    ''' <summary>A click on a channel's check box hides its line; another shows it again.</summary>
     <Fact>
     Public Sub TableCheckBoxHidesAndShowsItsLine()
         Ui.Run(Sub()
@@ -190,7 +190,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T6: one or two columns of charts, saved, and laid out again on a resize.</summary>
+    ''' <summary>One or two columns of charts, saved, and laid out again on a resize.</summary>
     <Fact>
     Public Sub OneAndTwoColumnLayoutsAreSavedAndFollowResizing()
         Ui.Run(Sub()
@@ -223,7 +223,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T7: 設定 shows or hides charts, saves the choice, and the layout follows.</summary>
+    ''' <summary>設定 shows or hides charts, saves the choice, and the layout follows.</summary>
     <Fact>
     Public Sub SettingsDialogHidesChartsAndSavesTheChoice()
         Ui.Run(Sub()
@@ -254,7 +254,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T8: 座標軸設定 sets the axis ranges of the chart it was opened from; blank is automatic.</summary>
+    ''' <summary>座標軸設定 sets the axis ranges of the chart it was opened from; blank is automatic.</summary>
     <Fact>
     Public Sub AxisDialogSetsTheRangesOfItsChart()
         Ui.Run(Sub()
@@ -278,7 +278,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T9: 閾値線設定 saves the limits, width and colours and redraws Series33/Series34.</summary>
+    ''' <summary>閾値線設定 saves the limits, width and colours and redraws Series33/Series34.</summary>
     <Fact>
     Public Sub LimitLineDialogSavesAndRedrawsTheLines()
         Ui.Run(Sub()
@@ -304,7 +304,7 @@ Public Class StatisticsTests
     End Sub
 
     ''' <summary>
-    ''' T10 and W4: the wave button opens the shot's waveform, or says it is missing; the arrow keys
+    ''' The wave button opens the shot's waveform, or says it is missing; the arrow keys
     ''' in the waveform window move the Statistics cursor and load the next shot's waveform.
     ''' </summary>
     <Fact>
@@ -328,7 +328,7 @@ Public Class StatisticsTests
                End Sub)
     End Sub
 
-    ''' <summary>T11 and W3: 印刷 previews the client area of Statistics and the whole waveform window.</summary>
+    ''' <summary>印刷 previews the client area of Statistics and the whole waveform window.</summary>
     <Fact>
     Public Sub PrintPreviewsAPictureOfTheWindow()
         Ui.Run(Sub()

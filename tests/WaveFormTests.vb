@@ -5,7 +5,7 @@ Imports R = TrendViewer.My.Resources.Resources
 Public Class WaveFormTests
 
     ''' <summary>
-    ''' W1 and W2: File > 波形 opens an empty window; 開く plots each channel against time with its
+    ''' File > 波形 opens an empty window; 開く plots each channel against time with its
     ''' peak and integral (sum x 0.5 s); 値表示 puts the values at the cursor in the status bar.
     ''' </summary>
     <Fact>
